@@ -39,7 +39,7 @@ Partial Public Class frm_Monitor
             If objFBD.SelectedPath.ToString.Substring(Len(objFBD.SelectedPath.ToString) - 1) = "\" Then
                 Filename = objFBD.SelectedPath & Filename
             Else
-                Filename = objFBD.SelectedPath & "\" & Filename
+                Filename = objFBD.SelectedPath & IO.Path.DirectorySeparatorChar & Filename
             End If
 
             Cursor.Current = Cursors.WaitCursor

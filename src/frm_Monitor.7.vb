@@ -48,7 +48,7 @@ Partial Public Class frm_Monitor
 
         'create Video depths
         Dim NewDepths(VideoMaxFrames) As Int16
-        VideoDepths.Item(DepthWidth * DepthHeight) = NewDepths
+        VideoDepths(DepthWidth * DepthHeight) = NewDepths
 
         ' init Bitmaparray
 
@@ -66,7 +66,7 @@ Partial Public Class frm_Monitor
                 Next
             Next
 
-            VideoDepths.Item(x) = Depths
+            VideoDepths(x) = Depths
         Next
 
         pbStatus.Value = 0
@@ -199,7 +199,7 @@ Partial Public Class frm_Monitor
                 Next
             Next
 
-            VideoDepths.Item(VideoTopicalFrame) = newDepths
+            VideoDepths(VideoTopicalFrame) = newDepths
 
             ' 2. COLOR
             Dim ColorFrameRef As ColorFrameReference = multiSourceFrame.ColorFrameReference
@@ -361,7 +361,7 @@ Partial Public Class frm_Monitor
                         VideoPicture(x).RotateFlip(RotateFlipType.RotateNoneFlipX)
                     Catch ex As Exception
                     End Try
-                    Mirror_Array(VideoDepths.Item(x))
+                    Mirror_Array(VideoDepths(x))
 
                 Next
                 pbStatus.Visible = False
@@ -380,7 +380,7 @@ Partial Public Class frm_Monitor
                         VideoPicture(x).RotateFlip(RotateFlipType.RotateNoneFlipY)
                     Catch ex As Exception
                     End Try
-                    Flip_Array(VideoDepths.Item(x))
+                    Flip_Array(VideoDepths(x))
 
                 Next
                 pbStatus.Visible = False
@@ -399,7 +399,7 @@ Partial Public Class frm_Monitor
 
             'set last Frame
             'print values to picture
-            depths = VideoDepths.Item(1)
+            depths = VideoDepths(1)
 
             LivePicture = VideoPicture(1)
 
@@ -421,7 +421,7 @@ Partial Public Class frm_Monitor
 
         'average Frames
         For i As Integer = 1 To VideoTopicalFrame
-            newDepths = VideoDepths.Item(i)
+            newDepths = VideoDepths(i)
 
             For x As Integer = 1 To DepthWidth - 1
                 For y As Integer = 1 To DepthHeight - 1
@@ -471,7 +471,7 @@ Partial Public Class frm_Monitor
 
         'max Frames
         For i As Integer = 1 To VideoTopicalFrame
-            Max_depths = VideoDepths.Item(i)
+            Max_depths = VideoDepths(i)
 
             For x As Integer = 1 To DepthWidth - 1
                 For y As Integer = 1 To DepthHeight - 1
@@ -508,7 +508,7 @@ Partial Public Class frm_Monitor
 
         'min Frames
         For i As Integer = 1 To VideoTopicalFrame
-            Min_depths = VideoDepths.Item(i)
+            Min_depths = VideoDepths(i)
 
             For x As Integer = 1 To DepthWidth - 1
                 For y As Integer = 1 To DepthHeight - 1
@@ -575,7 +575,7 @@ Partial Public Class frm_Monitor
         If fd.SelectedPath.ToString.Substring(Len(fd.SelectedPath.ToString) - 1) = "\" Then
             filename = fd.SelectedPath & filename
         Else
-            filename = fd.SelectedPath & "\" & filename
+            filename = fd.SelectedPath & IO.Path.DirectorySeparatorChar & filename
         End If
 
 
@@ -587,7 +587,7 @@ Partial Public Class frm_Monitor
         FileOpen(Filehandle, filename & ".r3v", OpenMode.Binary)
 
         For i = 1 To VideoTopicalFrame
-            Record.depths = VideoDepths.Item(i)
+            Record.depths = VideoDepths(i)
             ' One Record_Structure per frame, in frame order; loading reads them back the same way
             ' until end of file.
             FilePut(Filehandle, Record)
@@ -654,7 +654,7 @@ Partial Public Class frm_Monitor
         Do While Not EOF(Filehandle)
             FileGet(Filehandle, Record)
             x += 1
-            VideoDepths.Item(x) = Record.depths
+            VideoDepths(x) = Record.depths
 
             Try
                 ' Pictures are looked up by base name and a four-digit frame number, e.g.
@@ -679,7 +679,7 @@ Partial Public Class frm_Monitor
         sbVideo.Enabled = True
 
         'print values to picture
-        depths = VideoDepths.Item(1)
+        depths = VideoDepths(1)
 
         LivePicture = VideoPicture(1)
 
@@ -702,7 +702,7 @@ Partial Public Class frm_Monitor
     End Sub
 
     Private Sub sbVideo_ValueChanged(sender As Object, e As EventArgs) Handles sbVideo.ValueChanged
-        depths = VideoDepths.Item(sbVideo.Value)
+        depths = VideoDepths(sbVideo.Value)
         lblFrame.Text = sbVideo.Value.ToString & " / " & VideoTopicalFrame.ToString
         Try
             LivePicture = VideoPicture(sbVideo.Value)
@@ -723,7 +723,7 @@ Partial Public Class frm_Monitor
         'allow only select from start of the frame to the current position
         VideoTopicalFrame = sbVideo.Value
         lblFrame.Text = sbVideo.Value.ToString & " / " & VideoTopicalFrame.ToString
-        depths = VideoDepths.Item(VideoTopicalFrame)
+        depths = VideoDepths(VideoTopicalFrame)
         sbVideo.Maximum = VideoTopicalFrame
 
         Try
@@ -744,14 +744,14 @@ Partial Public Class frm_Monitor
         ' Cutting at the current position drops that frame too: with 100 frames and the bar at 30,
         ' frames 31 to 100 move to 1 to 70 and the count becomes 70.
         For x = 1 To VideoTopicalFrame - sbVideo.Value
-            VideoDepths(x) = VideoDepths.Item(x + Movenum)
+            VideoDepths(x) = VideoDepths(x + Movenum)
             VideoPicture(x) = VideoPicture(x + Movenum)
         Next
 
         VideoTopicalFrame = VideoTopicalFrame - Movenum
         sbVideo.Value = 1
         lblFrame.Text = sbVideo.Value.ToString & " / " & VideoTopicalFrame.ToString
-        depths = VideoDepths.Item(1)
+        depths = VideoDepths(1)
         sbVideo.Maximum = VideoTopicalFrame
 
         Try

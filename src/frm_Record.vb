@@ -332,7 +332,7 @@ Public Class frm_Record
             pFileName = Application.StartupPath
         End If
 
-        pFileName = pFileName & "\PLYViewer.ply"
+        pFileName = pFileName & IO.Path.DirectorySeparatorChar & "PLYViewer.ply"
 
         file = FreeFile()
         FileOpen(file, pFileName, OpenMode.Output)
@@ -460,7 +460,7 @@ Public Class frm_Record
             pFileName = Application.StartupPath
         End If
 
-        pFileName = pFileName & "\PLYViewer.ply"
+        pFileName = pFileName & IO.Path.DirectorySeparatorChar & "PLYViewer.ply"
 
         file = FreeFile()
         FileOpen(file, pFileName, OpenMode.Output)
@@ -643,7 +643,7 @@ Public Class frm_Record
         If Not Directory.Exists(pFileName) Then
             pFileName = Application.StartupPath
         End If
-        pFileName = pFileName & "\PLYViewer.ply"
+        pFileName = pFileName & IO.Path.DirectorySeparatorChar & "PLYViewer.ply"
 
         ' A missing file only produces a warning; the converter is still started.
         If Not File.Exists(pFileName) Then

@@ -678,11 +678,11 @@ Module bas_Function
         If Right(Pfad, 1) <> "\" Then Pfad &= "\"
 
         'Bei 1_ soll kein unterstrich sein 1_0_0_P sonst könne nicht gewünschtes bild aufgefunden werden
-        Dateiname = Dir(Pfad & "1_*_0_P.JPG")
+        Dateiname = Dir(Pfad & "1_*_0_P.jpg")
         If Dateiname <> "" Then
             Do
                 ' The number is the text between the leading "1_" and the next underscore.
-                ' Example: "1_17_0_P.JPG" gives 17, so the result is 18; with no match the result
+                ' Example: "1_17_0_P.jpg" gives 17, so the result is 18; with no match the result
                 ' is 1.
                 Temp = Right(Dateiname, Len(Dateiname) - Len("1_"))
                 Temp = Left(Temp, InStr(Temp, "_") - 1)
@@ -839,9 +839,9 @@ Module bas_Function
 
         For x = 0 To DepthWidth - 1
             For y = 0 To DepthHeight - 1
-                ' Reverses each row: for x 1 it reads column DepthWidth - 1. The temp copy is
+                ' Reverses each row: for x 0 it reads column DepthWidth - 1. The temp copy is
                 ' needed because writing into the same array would overwrite values not yet moved.
-                Field(x + y * DepthWidth) = temp(DepthWidth - x, y)
+                Field(x + y * DepthWidth) = temp(DepthWidth - 1 - x, y)
             Next
         Next
 
@@ -865,8 +865,8 @@ Module bas_Function
 
         For x = 0 To DepthWidth - 1
             For y = 0 To DepthHeight - 1
-                ' Reverses the row order the same way: y 1 reads row DepthHeight - 1.
-                Field(x + y * DepthWidth) = temp(x, DepthHeight - y)
+                ' Reverses the row order the same way: y 0 reads row DepthHeight - 1.
+                Field(x + y * DepthWidth) = temp(x, DepthHeight - 1 - y)
             Next
         Next
 

@@ -1,0 +1,77 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Reaches the program as it joins itself: the default form instances, private handlers and
+''' fields, and its settings file beside the runner.
+''' </summary>
+Module Helpers
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Function Mon() As frm_Monitor
+        Return Global.BodyScanV2.My.MyProject.Forms.frm_Monitor
+    End Function
+
+    Function CallPrivate(target As Object, name As String, ParamArray args() As Object) As Object
+        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
+        Try
+            Return t.GetMethod(name, Flags).Invoke(If(TypeOf target Is Type, Nothing, target), args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    Function Field(target As Object, name As String) As Object
+        Dim f = target.GetType().GetField(name, Flags)
+        If f IsNot Nothing Then Return f.GetValue(target)
+        Return target.GetType().GetProperty(name, Flags).GetValue(target)
+    End Function
+
+    Sub SetField(target As Object, name As String, value As Object)
+        target.GetType().GetField(name, Flags).SetValue(target, value)
+    End Sub
+
+    ''' <summary>Handlers take (sender, e); this calls one with a plain EventArgs.</summary>
+    Sub Click(target As Object, handler As String)
+        CallPrivate(target, handler, target, EventArgs.Empty)
+    End Sub
+
+    ReadOnly Property Folder As String
+        Get
+            Return Application.StartupPath
+        End Get
+    End Property
+
+    ''' <summary>Writes the test's own BodyScan.ini beside the program.</summary>
+    Sub WriteIni(ParamArray lines() As String)
+        File.WriteAllLines(Path.Combine(Folder, "BodyScan.ini"), lines)
+    End Sub
+
+    Function ReadIni() As String
+        Return File.ReadAllText(Path.Combine(Folder, "BodyScan.ini"))
+    End Function
+
+    ''' <summary>Processes window messages, and with them the timers, until done or 20 s pass.</summary>
+    Function Pump(done As Func(Of Boolean)) As Boolean
+        Dim until As Date = Now.AddSeconds(20)
+        Do
+            Application.DoEvents()
+            If done() Then Return True
+            Thread.Sleep(10)
+        Loop While Now < until
+        Return False
+    End Function
+
+    ''' <summary>A frame with every pixel at depth, as the scanner delivers it.</summary>
+    Function Frame(depth As Short) As Short()
+        Dim f(512 * 424) As Short
+        For i As Integer = 0 To 512 * 424 - 1
+            f(i) = depth
+        Next
+        Return f
+    End Function
+
+End Module
