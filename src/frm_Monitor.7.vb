@@ -518,7 +518,7 @@ Partial Public Class frm_Monitor
                         If (Min_depths(x + y * DepthWidth) < New_depths(x + y * DepthWidth)) Then
                             New_depths(x + y * DepthWidth) = Min_depths(x + y * DepthWidth)
                         ElseIf New_depths(x + y * DepthWidth) = 0 Then
-                            New_depths(x + y * DepthWidth) = TopicalDistanceMax
+                            New_depths(x + y * DepthWidth) = Min_depths(x + y * DepthWidth)
                         End If
 
                     End If

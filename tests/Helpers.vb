@@ -75,3 +75,51 @@ Module Helpers
     End Function
 
 End Module
+
+''' <summary>
+''' Runs a handler that opens modal dialogs and answers each in turn as a user would: an answer
+''' "text|Button" types text into the empty text or combo box, then the named button is pressed.
+''' </summary>
+Module Dialogs
+
+    Sub Answering(run As Action, ParamArray answers() As String)
+        Dim queue As New Queue(Of String)(answers)
+        Dim unexpected As String = Nothing
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 150}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
+                If dialog Is Nothing Then Exit Sub
+                If queue.Count = 0 Then
+                    unexpected = dialog.Text
+                    dialog.Close()
+                    Exit Sub
+                End If
+                Dim answer = queue.Dequeue().Split("|"c)
+                Dim all = Flatten(dialog)
+                If answer.Length > 1 Then
+                    all.First(Function(c) (TypeOf c Is TextBox OrElse TypeOf c Is ComboBox) AndAlso c.Text = "").Text = answer(0)
+                End If
+                Dim button = all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = answer.Last())
+                button.PerformClick()
+            End Sub
+        timer.Start()
+        Try
+            run()
+        Finally
+            timer.Dispose()
+        End Try
+        Assert.Empty(queue)
+        Assert.Null(unexpected)
+    End Sub
+
+    Private Function Flatten(parent As Control) As List(Of Control)
+        Dim all As New List(Of Control)
+        For Each c As Control In parent.Controls
+            all.Add(c)
+            all.AddRange(Flatten(c))
+        Next
+        Return all
+    End Function
+
+End Module
