@@ -84,15 +84,18 @@ Module Dialogs
 
     Sub Answering(run As Action, ParamArray answers() As String)
         Dim queue As New Queue(Of String)(answers)
-        Dim unexpected As String = Nothing
+        Dim unexpected As String = Nothing, waiting As Form = Nothing, since As Date
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 150}
         AddHandler timer.Tick,
             Sub()
                 Dim dialog = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal)
                 If dialog Is Nothing Then Exit Sub
                 If queue.Count = 0 Then
-                    unexpected = dialog.Text
-                    dialog.Close()
+                    If dialog IsNot waiting Then waiting = dialog : since = Now
+                    If Now > since.AddSeconds(5) Then
+                        unexpected = dialog.Text
+                        dialog.Close()
+                    End If
                     Exit Sub
                 End If
                 Dim answer = queue.Dequeue().Split("|"c)

@@ -149,4 +149,28 @@ Public Class LiveViewTests
         Assert.Equal(original, f)
     End Sub
 
+    <Fact>
+    Sub BasicButtonsHdPictureAndSensorLight()
+        WriteIni("[Settings]", "HD4zu3=True")
+        Dim m = Mon()
+        m.btnImageType2_Click(m, EventArgs.Empty)
+        Assert.Equal(5, m.mode)
+        m.btnImageType1_Click(m, EventArgs.Empty)
+        Assert.Equal(0, m.mode)
+        Assert.Equal(0, BodyScanV2.INI.INI_Read_Integer("Display", "Display", 9))
+
+        m.ImageHD.Checked = True
+        Try
+            Dim shown As Bitmap = RunUntilDrawn(m, Function() m.LivePicture)
+            Assert.Equal(New Size(1304, 1080), shown.Size)
+        Finally
+            m.ImageHD.Checked = False
+        End Try
+        Click(m, "TimerSensorAvailible_Tick")
+        Assert.Equal(Color.DarkGreen, m.picSensorStatus.BackColor)
+        m.nui.Close()
+        Click(m, "TimerSensorAvailible_Tick")
+        Assert.Equal(Color.Red, m.picSensorStatus.BackColor)
+    End Sub
+
 End Class

@@ -31,6 +31,8 @@ Public Class MonitorTests
         WriteIni("[Distance]", "DistanceLowSet1=60", "DistanceHighSet1=90")
         Dim m = Mon()
         Dim trkMin As TrackBar = Field(m, "trkMinDistance"), trkMax As TrackBar = Field(m, "trkMaxDistance")
+        trkMin.Value = 500
+        trkMax.Value = 2000
         trkMax.Value = 1500
         trkMin.Value = 800
         Assert.Equal(800, m.TopicalDistanceMin)
