@@ -104,7 +104,8 @@ Module Dialogs
                     all.First(Function(c) (TypeOf c Is TextBox OrElse TypeOf c Is ComboBox) AndAlso c.Text = "").Text = answer(0)
                 End If
                 Dim button = all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = answer.Last())
-                button.PerformClick()
+                ' Pressed once this tick has returned, so that a dialog the button opens is answered too.
+                dialog.BeginInvoke(New Action(AddressOf button.PerformClick))
             End Sub
         timer.Start()
         Try

@@ -37,13 +37,14 @@ Public Class LiveViewTests
 
     <Fact>
     Sub DepthLayerShowsInRangePixelsOnTheMirroredSide()
-        WriteIni("[Display]", "HighLightValue=0")
+        WriteIni("[Settings]", "DisplayMirror=True")
         Scene(1010, 3000, Color.White)
         Dim m = Mon()
         m.TopicalDistanceMin = 800
         m.TopicalDistanceMax = 1500
         m.mode = 5
-        Mirror = True
+        Answering(Sub() Click(m, "btnSettings_Click"), "Cancel")
+        Assert.True(Mirror)
         Try
             Dim shown As Bitmap = RunUntilDrawn(m, Function() m.imgDisplay.Image)
             Assert.Equal(Color.FromArgb(128, 128, 128).ToArgb(), shown.GetPixel(511, 150).ToArgb())

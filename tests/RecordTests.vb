@@ -77,7 +77,15 @@ Public Class RecordTests
         Assert.Equal("2", m.lblRecordsetNumber.Text)
 
         BodyScanV2.INI.INI_Write_String("Settings", "ExportQuality", "2")
-        Answering(Sub() m.btnRecord_Click(m, EventArgs.Empty), "Save")
+        BodyScanV2.INI.INI_Write_Boolean("Settings", "CheckSaveNote", True)
+        UseBalaceBoard = True
+        m.lblBBTotal.Text = "70.0"
+        Try
+            Answering(Sub() m.btnRecord_Click(m, EventArgs.Empty), "Save", "OK")
+        Finally
+            UseBalaceBoard = False
+        End Try
+        Assert.Contains("Total:   70.0", File.ReadAllText(client & "1_2_Note.txt"))
         lines = File.ReadAllLines(client & "1_2_P.dat")
         Assert.Equal({"106", "128"}, Numbers(lines(0)))
         Assert.Equal(106 * 128, Numbers(String.Join(" ", lines.Skip(2))).Length)
