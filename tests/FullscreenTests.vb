@@ -137,4 +137,27 @@ Public Class FullscreenTests
         Assert.False(frm_Combine_IsVisible)
     End Sub
 
+    <Fact>
+    Sub DietModeSplitsTheViewAndExitsOnlyWithTheCode()
+        WriteIni("[Settings]", "FullscreenShowFlash=False")
+        diet_insoles = True
+        Try
+            Using v As New frm_Vollbild
+                Dim shown As New Bitmap(8, 8)
+                v.imgDisplay.Image = shown
+                Click(v, "frmVollbild_Load")
+                Assert.True(v.PictureMulti)
+                Assert.True(frm_Vollbild_IsVisible)
+                Answering(Sub() Click(v, "btnAbbrechen_Click"), "1234|OK")
+                Assert.False(v.IsDisposed)
+                Answering(Sub() Click(v, "btnAbbrechen_Click"), "0000|OK")
+                Assert.True(v.IsDisposed)
+                Assert.Same(shown, Mon().imgDisplay.Image)
+            End Using
+        Finally
+            diet_insoles = False
+            frm_Vollbild_IsVisible = False
+        End Try
+    End Sub
+
 End Class
