@@ -105,9 +105,13 @@ Namespace System.Windows.Media.Imaging
     End Class
 
     Public MustInherit Class BitmapEncoder
+        Private ReadOnly FileFormat As Global.System.Drawing.Imaging.ImageFormat
+
         Public ReadOnly Property Frames As New List(Of BitmapFrame)
 
-        Friend MustOverride ReadOnly Property FileFormat As Global.System.Drawing.Imaging.ImageFormat
+        Friend Sub New(fileFormat As Global.System.Drawing.Imaging.ImageFormat)
+            Me.FileFormat = fileFormat
+        End Sub
 
         Public Sub Save(stream As Stream)
             Using bmp As Bitmap = Frames(0).ToBitmap()
@@ -119,21 +123,17 @@ Namespace System.Windows.Media.Imaging
     Public Class BmpBitmapEncoder
         Inherits BitmapEncoder
 
-        Friend Overrides ReadOnly Property FileFormat As Global.System.Drawing.Imaging.ImageFormat
-            Get
-                Return Global.System.Drawing.Imaging.ImageFormat.Bmp
-            End Get
-        End Property
+        Public Sub New()
+            MyBase.New(Global.System.Drawing.Imaging.ImageFormat.Bmp)
+        End Sub
     End Class
 
     Public Class PngBitmapEncoder
         Inherits BitmapEncoder
 
-        Friend Overrides ReadOnly Property FileFormat As Global.System.Drawing.Imaging.ImageFormat
-            Get
-                Return Global.System.Drawing.Imaging.ImageFormat.Png
-            End Get
-        End Property
+        Public Sub New()
+            MyBase.New(Global.System.Drawing.Imaging.ImageFormat.Png)
+        End Sub
     End Class
 
     Public Class BitmapImage
