@@ -435,7 +435,7 @@ Partial Public Class frm_Monitor
 
         SetMinMaxDistance()
 
-        INI_Write_String("Distance", "DistanceHighUser", trkMaxDistance.Value.ToString)
+        If IsHandleCreated Then INI_Write_String("Distance", "DistanceHighUser", trkMaxDistance.Value.ToString)
 
         If isRunning = False Then
             NotRunningDisplay()
@@ -471,7 +471,7 @@ Partial Public Class frm_Monitor
 
         SetMinMaxDistance()
 
-        INI_Write_String("Distance", "DistanceLowUser", trkMinDistance.Value.ToString)
+        If IsHandleCreated Then INI_Write_String("Distance", "DistanceLowUser", trkMinDistance.Value.ToString)
 
         If isRunning = False Then
             NotRunningDisplay()

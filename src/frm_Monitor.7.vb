@@ -438,7 +438,8 @@ Partial Public Class frm_Monitor
             Next
         Next
 
-        'divide through cycles
+        'divide through cycles, into a copy so that the last frame keeps its values
+        newDepths = CType(newDepths.Clone(), Int16())
         For x As Integer = 1 To DepthWidth - 1
             For y As Integer = 1 To DepthHeight - 1
                 'Oldhandlig is only average

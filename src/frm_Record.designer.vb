@@ -206,6 +206,7 @@ Partial Class frm_Record
         Me.imgAnzeige.Location = New System.Drawing.Point(21, 14)
         Me.imgAnzeige.Margin = New System.Windows.Forms.Padding(4)
         Me.imgAnzeige.Name = "imgAnzeige"
+        Me.imgAnzeige.Padding = New System.Windows.Forms.Padding(1)
         Me.imgAnzeige.Size = New System.Drawing.Size(512, 424)
         Me.imgAnzeige.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.imgAnzeige.TabIndex = 29

@@ -364,7 +364,7 @@ Public Class frm_Vollbild
         ' pointer y = 76 maps to depth row 0.
         XPos = CInt(e.X / XFactor - XAdd)
         YPos = CInt(e.Y / YFactor - YAdd)
-        If XPos > 0 And YPos < DepthHeight And XPos > 0 And XPos < DepthWidth Then
+        If XPos > 0 And YPos < DepthHeight And YPos >= 0 And XPos < DepthWidth Then
             Try
                 ' depths is row-major with DepthWidth as stride. Point (10, 2) is index 10 + 2·512
                 ' = 1034. A value of 0 means no reading, and the label is cleared.
@@ -451,7 +451,7 @@ Public Class frm_Vollbild
         ' layout branch.
         XPos = CInt(e.X / XFactor - XAdd)
         YPos = CInt(e.Y / YFactor - YAdd)
-        If XPos > 0 And YPos < DepthHeight And XPos > 0 And XPos < DepthWidth Then
+        If XPos > 0 And YPos < DepthHeight And YPos >= 0 And XPos < DepthWidth Then
             Try
                 If frm_Monitor.depths(XPos + YPos * DepthWidth) > 0 Then
                     lblCoordinates.Text = (frm_Monitor.depths(XPos + YPos * DepthWidth) / 10).ToString("0.0") & " cm"

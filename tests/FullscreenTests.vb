@@ -107,6 +107,21 @@ Public Class FullscreenTests
     End Sub
 
     <Fact>
+    Sub DepthReadoutClearsOverTheStripAboveThePicture()
+        WriteIni("[Settings]", "FullscreenShowFlash=False")
+        Mon().depths = Frame(1210)
+        Using v As New frm_Vollbild
+            v.Size = New Size(700, 1000)
+            For Each handler In {"imgDisplay_MouseMove", "imgProfile_MouseMove"}
+                CallPrivate(v, handler, v, New MouseEventArgs(MouseButtons.None, 0, 300, 400, 0))
+                Assert.Equal("121.0 cm", v.lblCoordinates.Text)
+                CallPrivate(v, handler, v, New MouseEventArgs(MouseButtons.None, 0, 300, 2, 0))
+                Assert.Equal("", v.lblCoordinates.Text)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Sub CombineDrawsEachLiveFrameAsRainbowAtTheFactorsSize()
         WriteIni("[Combine]", "XFactor=150", "YFactor=50")
         Dim m = Mon()

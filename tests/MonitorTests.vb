@@ -31,6 +31,7 @@ Public Class MonitorTests
         WriteIni("[Distance]", "DistanceLowSet1=60", "DistanceHighSet1=90")
         Dim m = Mon()
         Dim trkMin As TrackBar = Field(m, "trkMinDistance"), trkMax As TrackBar = Field(m, "trkMaxDistance")
+        Assert.NotEqual(IntPtr.Zero, m.Handle)
         trkMin.Value = 500
         trkMax.Value = 2000
         trkMax.Value = 1500
@@ -49,6 +50,14 @@ Public Class MonitorTests
         Assert.Equal(699, m.TopicalDistanceMin)
         Assert.Equal(700, m.TopicalDistanceMax)
         Assert.Equal(3, INI_Read_Integer("Distance", "DistanceDefault", 0))
+    End Sub
+
+    <Fact>
+    Sub BuildingTheWindowKeepsTheStoredDistanceRange()
+        WriteIni("[Distance]", "DistanceLowUser=800", "DistanceHighUser=1500")
+        Dim built As New frm_Monitor
+        Assert.Equal(800, INI_Read_Integer("Distance", "DistanceLowUser", 0))
+        Assert.Equal(1500, INI_Read_Integer("Distance", "DistanceHighUser", 0))
     End Sub
 
     <Fact>

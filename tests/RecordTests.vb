@@ -185,6 +185,8 @@ Public Class RecordTests
         Assert.Equal({1000S, 1000S}, {m.depths(10 + 10 * 512), m.depths(11 + 10 * 512)})
         Click(m, "btnAverage_Click")
         Assert.Equal({1015S, 1013S}, {m.depths(10 + 10 * 512), m.depths(11 + 10 * 512)})
+        Click(m, "btnMax_Click")
+        Assert.Equal(1030S, m.depths(11 + 10 * 512))
     End Sub
 
     <Fact>
