@@ -20,22 +20,16 @@ Namespace WiimoteLib
     End Class
 
     Public Class Wiimote
-        Private ReadOnly LEDs(3) As Boolean
-
         Public ReadOnly Property WiimoteState As New WiimoteState
 
         Public Sub Connect()
         End Sub
 
         Public Sub Disconnect()
-            SetLEDs(False, False, False, False)
         End Sub
 
+        ''' <summary>The stand-in has no lights to switch.</summary>
         Public Sub SetLEDs(led1 As Boolean, led2 As Boolean, led3 As Boolean, led4 As Boolean)
-            LEDs(0) = led1
-            LEDs(1) = led2
-            LEDs(2) = led3
-            LEDs(3) = led4
         End Sub
     End Class
 
