@@ -118,11 +118,11 @@ Partial Public Class frm_Monitor
         End If
 
         If INI_Read_Boolean("SideCam", "Use", False) = True Then
-            ' The index check leaves the camera unassigned when out of range, yet the checkbox is
-            ' still shown.
+            ' The index check leaves the camera unassigned when out of range, and the checkbox is
+            ' then not shown.
             If TouchlessCam.Cameras.Count - 1 >= INI_Read_Integer("SideCam", "CameraNr", 0) Then CameraSideCam = TouchlessCam.Cameras.ElementAt(INI_Read_Integer("SideCam", "CameraNr", 0))
 
-            chkSideCam.Visible = True
+            chkSideCam.Visible = Not CameraSideCam Is Nothing
         Else
             chkSideCam.Visible = False
         End If
@@ -130,7 +130,7 @@ Partial Public Class frm_Monitor
         If INI_Read_Boolean("PodoCam", "Use", False) = True Then
             If TouchlessCam.Cameras.Count - 1 >= INI_Read_Integer("PodoCam", "CameraNr", 0) Then CameraPodoCam = TouchlessCam.Cameras.ElementAt(INI_Read_Integer("PodoCam", "CameraNr", 0))
 
-            chkPodoCam.Visible = True
+            chkPodoCam.Visible = Not CameraPodoCam Is Nothing
         Else
             chkPodoCam.Visible = False
         End If
@@ -244,6 +244,9 @@ Partial Public Class frm_Monitor
 
     Sub btnStart_Click(sender As Object, e As EventArgs) Handles btnStart.Click
 
+        ' Without a connected scanner (InitScanner failed) there is nothing to start.
+        If depthFrameDescription Is Nothing Then Exit Sub
+
         ' Going from a loaded measurement back to live capture picks the next free record number
         ' in the folder shown in lblPath.
         If load_measurement = True Then
@@ -327,6 +330,7 @@ Partial Public Class frm_Monitor
         Runtime.InteropServices.Marshal.Copy(ptr, BackgroundDisplayPixels, 0, numBytes)
 
         bmp.UnlockBits(sdsa)
+        bmp.Dispose()
 
 
         ' Exactly one subscription must exist while running. btnStart is disabled until Pause

@@ -175,12 +175,11 @@ Partial Public Class frm_Monitor
                 End If
 
                 ' Spreads Distance * 100 over three bytes. For depth 1500: 150000 Mod 256 = 240,
-                ' then 150000 / 256 = 585.94 is stored as 586 because / yields a Double that is
-                ' rounded on assignment, so middle = 74 and above = 2.
+                ' then the integer division 150000 \ 256 gives 585, so middle = 73 and above = 2.
                 BYTEunder = Distance Mod 256
-                Distance = Distance / 256
+                Distance = Distance \ 256
                 BYTEmiddle = Distance Mod 256
-                Distance = Distance / 256
+                Distance = Distance \ 256
                 BYTEabove = Distance Mod 100
 
                 pRowX = (y * RecordImage.Width + x) * 3
@@ -234,6 +233,7 @@ Partial Public Class frm_Monitor
         RecordForm.DisplayPicture = 2
 
         RecordForm.ShowDialog()
+        RecordForm.Dispose()
 
         Cursor.Current = Cursors.Default
     End Sub
@@ -292,6 +292,7 @@ Partial Public Class frm_Monitor
         RecordForm.imgColor.Image = LivePicture
 
         RecordForm.ShowDialog()
+        RecordForm.Dispose()
 
         Cursor.Current = Cursors.Default
 

@@ -130,6 +130,7 @@ Partial Public Class frm_Monitor
 
                 ' The whole trace is redrawn from the buffer into a fresh bitmap on every tick.
                 ' The gray dots are drawn first, then the axes, then the red current point on top.
+                If Not picCOG.Image Is Nothing Then picCOG.Image.Dispose()
                 picCOG.Image = New Bitmap(picCOG.Width, picCOG.Height)
                 Dim graphicimage As Graphics = Graphics.FromImage(picCOG.Image)
                 graphicimage.Clear(Color.Black)
@@ -140,7 +141,7 @@ Partial Public Class frm_Monitor
                     Ellipse.Width = 6
                     Ellipse.X = xValues(X)
                     Ellipse.Y = yValues(X)
-                    graphicimage.FillEllipse(New SolidBrush(Color.Gray), Ellipse)
+                    graphicimage.FillEllipse(Brushes.Gray, Ellipse)
                 Next
                 Dim VertLine As Integer = (picCOG.Width / 2)
                 Dim HorLine As Integer = (picCOG.Height / 2)
@@ -152,7 +153,7 @@ Partial Public Class frm_Monitor
                 roter_punkt.Width = 20
                 roter_punkt.X = x_COG - 10
                 roter_punkt.Y = y_COG - 10
-                graphicimage.FillEllipse(New SolidBrush(Color.Red), roter_punkt)
+                graphicimage.FillEllipse(Brushes.Red, roter_punkt)
 
                 graphicimage.Dispose()
                 picCOG.Invalidate()
@@ -167,8 +168,8 @@ Partial Public Class frm_Monitor
                 ' depths is read row by row: index = column + row * DepthWidth.
                 Dim Depth As Short = depths(XPos + (YPos * DepthWidth))
                 If Not Depth < 0 Then
-                    Dim yValue As Short = (((DepthWidth \ 2) - YPos) * (Depth - 10) * 0.0021)
-                    Dim xValue As Short = ((XPos - (DepthHeight \ 2)) * (Depth - 10) * 0.0021)
+                    Dim yValue As Short = (((DepthHeight \ 2) - YPos) * (Depth - 10) * 0.0021)
+                    Dim xValue As Short = ((XPos - (DepthWidth \ 2)) * (Depth - 10) * 0.0021)
                     TextDepth = Depth.ToString("0.00")
                     TextX = xValue.ToString("0.00")
                     TextY = yValue.ToString("0.00")
@@ -524,7 +525,9 @@ Partial Public Class frm_Monitor
         End Try
         Try
             ' A failed image load shows a message but the load continues.
-            LivePicture = Image.FromFile(Path & "1.jpg")
+            Using picture As Image = Image.FromFile(Path & "1.jpg")
+                LivePicture = New Bitmap(picture)
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

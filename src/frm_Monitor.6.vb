@@ -186,14 +186,14 @@ Partial Public Class frm_Monitor
 
     Private Sub lblMaxDistance_DoubleClick(sender As Object, e As EventArgs) Handles lblMaxDistance.DoubleClick
         ' The track bar holds tenths. A value of 1234 is shown as 123, and the input is multiplied
-        ' by 10 again.
+        ' by 10 again and kept within the track bar's range.
         Dim Inhalt As String = InputBox("Distance Max", "Renrotor", Int(trkMaxDistance.Value / 10))
-        If IsNumeric(Inhalt) Then trkMaxDistance.Value = CDbl(Inhalt) * 10
+        If IsNumeric(Inhalt) Then trkMaxDistance.Value = Math.Min(Math.Max(CDbl(Inhalt) * 10, trkMaxDistance.Minimum), trkMaxDistance.Maximum)
     End Sub
 
     Private Sub lblMinDistance_DoubleClick(sender As Object, e As EventArgs) Handles lblMinDistance.DoubleClick
         Dim Inhalt As String = InputBox("Distance Min", "Renrotor", Int(trkMinDistance.Value / 10))
-        If IsNumeric(Inhalt) Then trkMinDistance.Value = CDbl(Inhalt) * 10
+        If IsNumeric(Inhalt) Then trkMinDistance.Value = Math.Min(Math.Max(CDbl(Inhalt) * 10, trkMinDistance.Minimum), trkMinDistance.Maximum)
     End Sub
 
     Private Sub imgDisplay_Click(sender As Object, e As EventArgs) Handles imgDisplay.Click
@@ -285,6 +285,7 @@ Partial Public Class frm_Monitor
                 LocalBmp.UnlockBits(fbd)
                 If HD4zu3 Then
                     LivePicture = ChangePictureSize(LocalBmp)
+                    If Not LivePicture Is LocalBmp Then LocalBmp.Dispose()
                 Else
                     LivePicture = LocalBmp
                 End If

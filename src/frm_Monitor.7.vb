@@ -116,6 +116,7 @@ Partial Public Class frm_Monitor
         Marshal.Copy(ptr, BackgroundDisplayPixels, 0, RawImageSize)
 
         bmp.UnlockBits(bmp_Data)
+        bmp.Dispose()
 
 
         'start Kinect
@@ -155,9 +156,10 @@ Partial Public Class frm_Monitor
 
         'Ignored Frames for Framerate reducement
         Recuder += 1
-        ' Recuder counts every arrived event and only every VideoFrameRate-th one is kept; it is
-        ' Static, so the count carries over between recordings, and FPS 0 would make Mod throw.
-        If Recuder Mod VideoFrameRate = 0 Then
+        ' Recuder counts every arrived event and only every VideoFrameRate-th one is kept, every
+        ' fourth for FPS 3; it is Static, so the count carries over between recordings, and FPS 0
+        ' would make Mod throw.
+        If Recuder Mod If(VideoFrameRate = 3, 4, VideoFrameRate) = 0 Then
 
             'Next Frame
             VideoTopicalFrame += 1
@@ -339,9 +341,9 @@ Partial Public Class frm_Monitor
         imgDisplay.BackColor = Color.Silver
         lbl_Recording.Visible = False
 
-        ' Frames are numbered from 1, and slot 0 is never shown.
+        ' Frames are numbered from 1, and slot 0 is never shown, even when no frame was stored.
         sbVideo.Minimum = 1
-        sbVideo.Maximum = VideoTopicalFrame
+        sbVideo.Maximum = Math.Max(VideoTopicalFrame, 1)
         sbVideo.Value = 1
 
         Timer.Enabled = False
@@ -623,7 +625,7 @@ Partial Public Class frm_Monitor
         Dim Record As New Record_Structure
 
         ReDim Record.depths(DepthWidth * DepthHeight)
-        ' Holds pictures for at most 1000 frames.
+        ' Holds pictures for 1000 frames and grows for longer recordings.
         ReDim VideoPicture(1000)
 
         ' Create an instance of the open file dialog box.
@@ -655,12 +657,15 @@ Partial Public Class frm_Monitor
         Do While Not EOF(Filehandle)
             FileGet(Filehandle, Record)
             x += 1
+            If x > UBound(VideoPicture) Then ReDim Preserve VideoPicture(x)
             VideoDepths(x) = Record.depths
 
             Try
                 ' Pictures are looked up by base name and a four-digit frame number, e.g.
-                ' scan0001.jpg; Image.FromFile keeps each file open until the image is disposed.
-                VideoPicture(x) = System.Drawing.Image.FromFile(Filename & x.ToString("0000") & ".jpg")
+                ' scan0001.jpg; each is copied, so its file is not kept open.
+                Using picture As Image = System.Drawing.Image.FromFile(Filename & x.ToString("0000") & ".jpg")
+                    VideoPicture(x) = New Bitmap(picture)
+                End Using
             Catch ex As Exception
                 MsgBox(ex.Message)
 

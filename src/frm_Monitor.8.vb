@@ -90,29 +90,29 @@ Partial Public Class frm_Monitor
     End Function
 
     ''' <summary>
-    ''' Goes through an in-memory BMP encoding to turn a WPF bitmap into a GDI+ Bitmap.
+    ''' Goes through an in-memory BMP encoding to turn a WPF bitmap into a GDI+ Bitmap. The stream
+    ''' stays open for the bitmap's life, as GDI+ needs.
     ''' </summary>
     Private Function ConvertWriteableBitmapToBitmap(ByVal writeBmp As System.Windows.Media.Imaging.WriteableBitmap) As Bitmap
         Dim bmp As Bitmap
-        Using outStream As New System.IO.MemoryStream()
-            Dim enc As Windows.Media.Imaging.BitmapEncoder = New Windows.Media.Imaging.BmpBitmapEncoder()
-            enc.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(CType(writeBmp, System.Windows.Media.Imaging.BitmapSource)))
-            enc.Save(outStream)
-            bmp = New Bitmap(outStream)
-        End Using
+        Dim outStream As New System.IO.MemoryStream()
+        Dim enc As Windows.Media.Imaging.BitmapEncoder = New Windows.Media.Imaging.BmpBitmapEncoder()
+        enc.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(CType(writeBmp, System.Windows.Media.Imaging.BitmapSource)))
+        enc.Save(outStream)
+        bmp = New Bitmap(outStream)
         Return bmp
     End Function
 
 
     Public Function ConvertBitmapImageToBitmap(ByVal BitmapImage As System.Windows.Media.Imaging.BitmapImage) As Bitmap
         Dim bmp As Bitmap
-        Using outStream As New System.IO.MemoryStream()
-            Dim enc As Windows.Media.Imaging.BitmapEncoder = New Windows.Media.Imaging.BmpBitmapEncoder()
-            enc.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(CType(BitmapImage, System.Windows.Media.Imaging.BitmapSource)))
-            enc.Save(outStream)
-            bmp = New Bitmap(outStream)
-            Return bmp
-        End Using
+        ' The stream stays open for the bitmap's life, as GDI+ needs.
+        Dim outStream As New System.IO.MemoryStream()
+        Dim enc As Windows.Media.Imaging.BitmapEncoder = New Windows.Media.Imaging.BmpBitmapEncoder()
+        enc.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(CType(BitmapImage, System.Windows.Media.Imaging.BitmapSource)))
+        enc.Save(outStream)
+        bmp = New Bitmap(outStream)
+        Return bmp
     End Function
 
     Public Function ConvertWriteableBitmapToBitmapImage(ByVal wbm As System.Windows.Media.Imaging.WriteableBitmap) As System.Windows.Media.Imaging.BitmapImage

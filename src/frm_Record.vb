@@ -94,8 +94,7 @@ Public Class frm_Record
             Case 0
                 PrintLine(MemoryFileNumber, DepthHeight, DepthWidth)
                 PrintLine(MemoryFileNumber, MAX * 1, MIN * 1)
-                ' Rows start at 1, so row 0 is never written.
-                For Y = 1 To DepthHeight - 1
+                For Y = 0 To DepthHeight - 1
                     pbStatus.Value = Y
                     For X = 0 To DepthWidth - 1
                         ' Empty pixels take the farthest depth, so they are written as 0.
@@ -265,6 +264,7 @@ Public Class frm_Record
 
         If Not IsNothing(imgAnzeige.Image) Then
             bmp = New Bitmap(imgAnzeige.Image)
+            bmp.Dispose()
             ' Mouse position is used directly as a depth index, which only holds while the shown
             ' picture maps 1:1 to the 512 x 424 grid. Errors from other positions are swallowed.
             ' Example: 1234 shows "123.4 cm".
@@ -314,7 +314,7 @@ Public Class frm_Record
             For y = 0 To DepthHeight - 1
                 ' The header's vertex count comes from this count, so this filter and the > 0 test
                 ' in the writing loop have to select the same points.
-                If DepthGrid(x, y) <= MaxDistance And DepthGrid(x, y) >= MinDistance Then
+                If DepthGrid(x, y) <= MaxDistance And DepthGrid(x, y) >= MinDistance And DepthGrid(x, y) > 0 Then
                     lCounter = lCounter + 1
                 Else
                     DepthGrid(x, y) = 0
@@ -324,7 +324,7 @@ Public Class frm_Record
 
         pbStatus.Minimum = 0
         pbStatus.Value = 0
-        pbStatus.Maximum = DepthWidth
+        pbStatus.Maximum = DepthHeight
         pbStatus.Visible = True
 
         pFileName = INI_Read_String("PLYSettings", "PLYViewerPath", "")
@@ -369,10 +369,10 @@ Public Class frm_Record
 
                     lZ = DepthGrid(x, y)
                     ' Depth scaled by 0.0021 around the grid centre. Example: y = 100, depth 1010
-                    ' gives (256 - 100) * 1000 * 0.0021 = 327.6, and CShort rounds it to 328.
-                    ' Width's centre pairs with y and height's centre with x.
-                    lX = CShort(((DepthWidth \ 2) - y) * (lZ + lRandMin) * lEinheitWir)
-                    lY = CShort(((x - (DepthHeight \ 2)) * (lZ + lRandMin) * lEinheitWir))
+                    ' gives (212 - 100) * 1000 * 0.0021 = 235.2, and CShort rounds it to 235.
+                    ' Height's centre pairs with y and width's centre with x.
+                    lX = CShort(((DepthHeight \ 2) - y) * (lZ + lRandMin) * lEinheitWir)
+                    lY = CShort(((x - (DepthWidth \ 2)) * (lZ + lRandMin) * lEinheitWir))
                     If chkFlipPLY.Checked Then lY = -lY
 
                     lZ = FormatNumber(lZ, 2)
@@ -438,7 +438,7 @@ Public Class frm_Record
 
         For x = 0 To DepthWidth - 1
             For y = 0 To DepthHeight - 1
-                If DepthGrid(x, y) <= MaxDistance And DepthGrid(x, y) >= MinDistance Then
+                If DepthGrid(x, y) <= MaxDistance And DepthGrid(x, y) >= MinDistance And DepthGrid(x, y) > 0 Then
                     lCounter = lCounter + 1
                 Else
                     DepthGrid(x, y) = 0
@@ -452,7 +452,7 @@ Public Class frm_Record
 
         pbStatus.Minimum = 0
         pbStatus.Value = 0
-        pbStatus.Maximum = DepthWidth
+        pbStatus.Maximum = DepthHeight
         pbStatus.Visible = True
 
         pFileName = INI_Read_String("PLYSettings", "PLYViewerPath", "")
@@ -500,11 +500,11 @@ Public Class frm_Record
                 If DepthGrid(x, y) > 0 Then
 
                     lZ = DepthGrid(x, y)
-                    lX = CShort(((DepthWidth \ 2) - y) * (lZ + lRandMin) * lEinheitWir)
+                    lX = CShort(((DepthHeight \ 2) - y) * (lZ + lRandMin) * lEinheitWir)
                     If chkFlipPLY.Checked Then
-                        lY = CShort(-((x - (DepthHeight \ 2)) * (lZ + lRandMin) * lEinheitWir))
+                        lY = CShort(-((x - (DepthWidth \ 2)) * (lZ + lRandMin) * lEinheitWir))
                     Else
-                        lY = CShort(((x - (DepthHeight \ 2)) * (lZ + lRandMin) * lEinheitWir))
+                        lY = CShort(((x - (DepthWidth \ 2)) * (lZ + lRandMin) * lEinheitWir))
                     End If
                     'Farbcode aus Bild auswählen
 
@@ -544,6 +544,7 @@ Public Class frm_Record
             Print(file, vbLf)
         End If
         FileClose()
+        bmpDisplay.Dispose()
         pbStatus.Visible = False
         Me.Cursor = Cursors.Default
         StartMeshLab(pFileName)

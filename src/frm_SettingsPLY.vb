@@ -51,7 +51,7 @@ Public Class frm_SettingsPLY
     Private Sub btnMeshLabPath_Click(sender As Object, e As EventArgs) Handles btnMeshLabPath.Click
         Dim filediag As New OpenFileDialog
 
-        filediag.InitialDirectory = btnMeshLabPath.Text
+        filediag.FileName = txtMeshLabPath.Text
         filediag.Filter = "exe files (*.exe)|*.exe|All files (*.*)|*.*"
         ' FilterIndex is one-based, so 1 preselects the first filter pair.
         filediag.FilterIndex = 1
@@ -84,7 +84,7 @@ Public Class frm_SettingsPLY
     Private Sub btnMeshLabServerPath_Click(sender As Object, e As EventArgs) Handles btnMeshLabServerPath.Click
         Dim filediag As New OpenFileDialog
 
-        filediag.InitialDirectory = btnMeshLabServerPath.Text
+        filediag.FileName = txtMeshLabServerPath.Text
         filediag.Filter = "exe files (*.exe)|*.exe|All files (*.*)|*.*"
         filediag.FilterIndex = 1
 
@@ -97,7 +97,7 @@ Public Class frm_SettingsPLY
     Private Sub btnMeshLabServerScript_Click(sender As Object, e As EventArgs) Handles btnMeshLabServerScript.Click
         Dim filediag As New OpenFileDialog
 
-        filediag.InitialDirectory = btnMeshLabServerScript.Text
+        filediag.FileName = txtMeshLabServerScript.Text
         filediag.Filter = "meshlab script files (*.mlx)|*.mlx|All files (*.*)|*.*"
         filediag.FilterIndex = 1
 
@@ -110,7 +110,7 @@ Public Class frm_SettingsPLY
     Private Sub btnMeshLabServerExport_Click(sender As Object, e As EventArgs) Handles btnMeshLabServerExport.Click
         Dim filediag As New OpenFileDialog
 
-        filediag.InitialDirectory = btnMeshLabServerExport.Text
+        filediag.FileName = txtMeshLabServerExport.Text
         filediag.Filter = "STL (*.stl)|*.stl|PLY (*.ply)|*.ply|All files (*.*)|*.*"
         filediag.FilterIndex = 1
 

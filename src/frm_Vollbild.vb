@@ -103,8 +103,8 @@ Public Class frm_Vollbild
 
         Dim iFlash As Integer
         Dim bFlash As Boolean = INI_Read_Boolean("Settings", "FullscreenShowFlash", True)
-        ' The 400-pixel Flash strip exists only in landscape. In portrait, iFlash stays as read
-        ' but Flash is hidden.
+        ' The 400-pixel Flash strip exists only in landscape. In portrait, Flash is hidden and
+        ' iFlash is 0.
         If bFlash Then iFlash = 400 Else iFlash = 0
 
         If Me.Width > Me.Height Then
@@ -192,6 +192,7 @@ Public Class frm_Vollbild
 
         Else
             Flash.Visible = False
+            iFlash = 0
 
             ' Portrait puts the toolbar in a 100-high strip along the bottom and lays the buttons
             ' out horizontally.
@@ -407,7 +408,7 @@ Public Class frm_Vollbild
                         Dim lValue As Integer = frm_Monitor.depths(XPos + YPos * DepthWidth) * 1 - lRaw
                         ' The Double result is rounded when it is stored back into the Integer.
                         lValue = lValue * (1 / ProfileSenibility)
-                        If YPos + lValue > 0 And YPos + lValue < DepthHeight Then
+                        If YPos + lValue > 0 And YPos + lValue + 1 < DepthHeight Then
                             tmpBitmap.SetPixel(x, YPos + lValue, Color.Cyan)
                             tmpBitmap.SetPixel(x, YPos + lValue + 1, Color.Cyan)
                         End If
@@ -415,7 +416,7 @@ Public Class frm_Vollbild
 
                 Next
                 'Vertikal
-                For y As Integer = 1 To DepthWidth - 1
+                For y As Integer = 1 To DepthHeight - 1
                     tmpBitmap.SetPixel(XPos, y, Color.White)
                     Dim lRaw As Integer = frm_Monitor.depths(XPos + y * DepthWidth) * 1
                     If lRaw > 0 Then
@@ -423,7 +424,7 @@ Public Class frm_Vollbild
                         ' columns right of XPos.
                         Dim lValue As Integer = frm_Monitor.depths(XPos + YPos * DepthWidth) * 1 - lRaw
                         lValue = lValue * (1 / ProfileSenibility)
-                        If XPos + lValue > 0 And XPos + lValue < DepthWidth Then
+                        If XPos + lValue > 0 And XPos + 1 + lValue < DepthWidth Then
                             tmpBitmap.SetPixel(XPos + lValue, y, Color.Red)
                             tmpBitmap.SetPixel(XPos + 1 + lValue, y, Color.Red)
                         End If
@@ -562,8 +563,9 @@ Public Class frm_Vollbild
         If btnReport.Tag >= 0 And Trim(btnReport.Tag) <> "" Then
             btnReport.Tag = Val(btnReport.Tag) - 1
             btnReport.Text = "Report" & vbCrLf & "(" & Trim(btnReport.Tag) & ")"
-            ' Example: a Tag of 3 shows (2), then (1), and the report opens on the third tick.
-            If btnReport.Tag = 0 Then
+            ' Example: a Tag of 3 shows (2), then (1), and the report opens on the third tick; a
+            ' Tag of 0 opens it on the first.
+            If btnReport.Tag <= 0 Then
                 btnReport.Text = "Report"
                 btnReport.Tag = -1
                 btnReport_Click(sender, e)
@@ -574,8 +576,9 @@ Public Class frm_Vollbild
         If Clipboard.ContainsText Then
             s = Clipboard.GetText
             ' Expects text shaped like "82.5kg|1.80m|25.46BMI", with two '|' separators and BMI
-            ' not at position 0. That text yields kg "82.5", m "1.80" and BMI "25.5".
-            If s.IndexOf("BMI") > 0 Then
+            ' not at position 0; other text is left alone. That text yields kg "82.5", m "1.80"
+            ' and BMI "25.5".
+            If s.IndexOf("BMI") > 0 And s.Split("|"c).Length > 2 Then
                 ' Cleared at once so the same text is not read again on the next tick.
                 Clipboard.Clear()
                 s = s.Replace("BMI", "")

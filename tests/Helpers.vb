@@ -78,11 +78,16 @@ End Module
 
 ''' <summary>
 ''' Runs a handler that opens modal dialogs and answers each in turn as a user would: an answer
-''' "text|Button" types text into the empty text or combo box, then the named button is pressed.
+''' "text|Button" types text into the empty text or combo box (else the first one), then the named
+''' button is pressed. A look, if given, sees each dialog before it is answered.
 ''' </summary>
 Module Dialogs
 
     Sub Answering(run As Action, ParamArray answers() As String)
+        Answering(run, Nothing, answers)
+    End Sub
+
+    Sub Answering(run As Action, look As Action(Of Form), ParamArray answers() As String)
         Dim queue As New Queue(Of String)(answers)
         Dim unexpected As String = Nothing, waiting As Form = Nothing, since As Date
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 150}
@@ -101,8 +106,11 @@ Module Dialogs
                 Dim answer = queue.Dequeue().Split("|"c)
                 Dim all = Flatten(dialog)
                 If answer.Length > 1 Then
-                    all.First(Function(c) (TypeOf c Is TextBox OrElse TypeOf c Is ComboBox) AndAlso c.Text = "").Text = answer(0)
+                    Dim box = all.FirstOrDefault(Function(c) (TypeOf c Is TextBox OrElse TypeOf c Is ComboBox) AndAlso c.Text = "")
+                    If box Is Nothing Then box = all.First(Function(c) TypeOf c Is TextBox)
+                    box.Text = answer(0)
                 End If
+                If look IsNot Nothing Then look(dialog)
                 Dim button = all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = answer.Last())
                 ' Pressed once this tick has returned, so that a dialog the button opens is answered too.
                 dialog.BeginInvoke(New Action(AddressOf button.PerformClick))

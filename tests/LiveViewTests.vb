@@ -60,6 +60,10 @@ Public Class LiveViewTests
 
     <Fact>
     Sub ColourPictureShowsTheBodyBeforeTheBackground()
+        Using withoutScanner As New frm_Monitor
+            withoutScanner.btnStart_Click(withoutScanner, EventArgs.Empty)
+            Assert.False(withoutScanner.isRunning)
+        End Using
         Scene(1200, 2500, Color.FromArgb(200, 30, 10))
         Dim m = Mon()
         m.TopicalDistanceMin = 800

@@ -50,6 +50,9 @@ Public Class MonitorTests
         Assert.Equal(699, m.TopicalDistanceMin)
         Assert.Equal(700, m.TopicalDistanceMax)
         Assert.Equal(3, INI_Read_Integer("Distance", "DistanceDefault", 0))
+
+        Answering(Sub() Click(m, "lblMaxDistance_DoubleClick"), "250|OK")
+        Assert.Equal(2000, trkMax.Value)
     End Sub
 
     <Fact>
@@ -108,6 +111,10 @@ Public Class MonitorTests
         Assert.Equal({"1100", "1150", "1000", "1040"}, {m.lblLeftUp.Text, m.lblRightUp.Text, m.lblLeftDown.Text, m.lblRightDown.Text})
         Assert.Equal({"-50", "-40", "100", "110"}, {m.lblDiffUp.Text, m.lblDiffDown.Text, m.lblDiffLeft.Text, m.lblDiffRight.Text})
         Assert.Equal(600, m.prbLeftUp.Value)
+        m.mode = 5
+        CallPrivate(m, "imgDisplay_MouseMove", m, New MouseEventArgs(MouseButtons.None, 0, 256, 212, 0))
+        Click(m, "Timer_Tick")
+        Assert.Equal("x: 0.00 - y: 0.00 - z: 1000.00", Field(m, "lblDepth").Text)
 
         m.chkSet0.Checked = True
         Click(m, "Timer_Tick")

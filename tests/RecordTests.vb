@@ -1,4 +1,5 @@
 Imports BodyScanV2.Renrotor
+Imports Microsoft.Kinect
 
 ''' <summary>Record dialog, PLY export, Save and Load of measurements and videos.</summary>
 Public Class RecordTests
@@ -62,7 +63,10 @@ Public Class RecordTests
         m.LivePicture = Picture(Color.Red)
         m.imgDisplay.Image = Picture(Color.Blue)
 
-        Answering(Sub() m.btnRecord_Click(m, EventArgs.Empty), "Save")
+        Dim topical As Bitmap = Nothing
+        Answering(Sub() m.btnRecord_Click(m, EventArgs.Empty), Sub(dialog) topical = CType(dialog, frm_Record).imgTopical.Image, "Save")
+        ' 1100 is spread as 110000 = 1 * 65536 + 173 * 256 + 176 over blue, green and red.
+        Assert.Equal(Color.FromArgb(176, 173, 1).ToArgb(), topical.GetPixel(10, 11).ToArgb())
         Dim lines = File.ReadAllLines(client & "1_1_P.dat")
         Assert.Equal({"212", "256"}, Numbers(lines(0)))
         Assert.Equal({"900", "1100"}, Numbers(lines(1)))
@@ -92,6 +96,15 @@ Public Class RecordTests
         Assert.True(File.Exists(client & "1_2_0_P.jpg"))
         Assert.Equal("3", m.lblRecordsetNumber.Text)
         Assert.Equal(3, Finde_Naechste_Nummer(client))
+
+        BodyScanV2.INI.INI_Write_String("Settings", "ExportQuality", "0")
+        For Each key In {"CheckSaveNote", "CheckSaveR3D", "CheckPLYtoClient"}
+            BodyScanV2.INI.INI_Write_Boolean("Settings", key, False)
+        Next
+        Answering(Sub() m.btnRecord_Click(m, EventArgs.Empty), "Save")
+        lines = File.ReadAllLines(client & "1_3_P.dat")
+        Assert.Equal({"424", "512"}, Numbers(lines(0)))
+        Assert.Equal(424 * 512, Numbers(String.Join(" ", lines.Skip(2))).Length)
     End Sub
 
     <Fact>
@@ -102,12 +115,13 @@ Public Class RecordTests
             r.depthsCopy(300 + 100 * 512) = 1010
             r.depthsCopy(0) = 600
             r.depthsCopy(1) = 3000
-            r.MinDistance = 500
+            r.MinDistance = 0
             r.MaxDistance = 2000
             Click(r, "btnExportPLY_Click")
             Dim lines = File.ReadAllLines(Path.Combine(Folder, "PLYViewer.ply"))
             Assert.Contains("element vertex 2", lines)
-            Assert.Equal({"263" & vbTab & "317" & vbTab & "600", "-185" & vbTab & "328" & vbTab & "1010"}, lines.Skip(8).Take(2))
+            ' Offsets from the frame's centre, column 256 and row 212.
+            Assert.Equal({"317" & vbTab & "263" & vbTab & "600", "-92" & vbTab & "235" & vbTab & "1010"}, lines.Skip(8).Take(2))
 
             Dim shown = Picture(Color.White)
             shown.SetPixel(300, 100, Color.FromArgb(10, 20, 30))
@@ -117,8 +131,9 @@ Public Class RecordTests
             Click(r, "btnExportNOMODIFY_Click")
             lines = File.ReadAllLines(Path.Combine(Folder, "PLYViewer.ply"))
             Assert.Contains("property uchar red", lines)
-            Assert.Equal({"-263" & vbTab & "317" & vbTab & "600" & vbTab & "255" & vbTab & "255" & vbTab & "255",
-                          "185" & vbTab & "328" & vbTab & "1010" & vbTab & "10" & vbTab & "20" & vbTab & "30"}, lines.Skip(11).Take(2))
+            Assert.Contains("element vertex 2", lines)
+            Assert.Equal({"-317" & vbTab & "263" & vbTab & "600" & vbTab & "255" & vbTab & "255" & vbTab & "255",
+                          "92" & vbTab & "235" & vbTab & "1010" & vbTab & "10" & vbTab & "20" & vbTab & "30"}, lines.Skip(11).Take(2))
         End Using
     End Sub
 
@@ -155,7 +170,18 @@ Public Class RecordTests
         Dim m = Mon()
         Click(m, "btnVideo_Click")
         Click(m, "btnVideoStart_Click")
+        Click(m, "btnVideoStop_Click")
+        Assert.True(m.btnVideoStart.Enabled)
+
+        Click(m, "btnVideoStart_Click")
+        Dim events As Integer
+        Dim reader As MultiSourceFrameReader = Field(m, "FrameReader")
+        Dim counter As EventHandler(Of MultiSourceFrameArrivedEventArgs) = Sub() events += 1
+        AddHandler reader.MultiSourceFrameArrived, counter
         Assert.True(Pump(Function() m.btnVideoStart.Enabled))
+        RemoveHandler reader.MultiSourceFrameArrived, counter
+        ' FPS 3 keeps every fourth of the scanner's frames, so the ninth kept one ends the recording.
+        Assert.InRange(events, 33, 40)
         Assert.Equal(8, m.sbVideo.Maximum)
         Assert.Equal(8, Field(m, "VideoTopicalFrame"))
         Assert.NotNull(m.VideoDepths(8))
@@ -211,6 +237,25 @@ Public Class RecordTests
         m.sbVideo.Value = 2
         Assert.Equal(1100, m.depths(8))
         Assert.True(m.LivePicture.GetPixel(5, 5).R > 60)
+
+        ' A recording of 1001 frames, more than 33 seconds at full rate.
+        Dim frameBytes = File.ReadAllBytes(Path.Combine(target, "clip.r3v"))
+        Dim tiny = Path.Combine(target, "long0001.jpg")
+        Picture(Color.Red).Clone(New Rectangle(0, 0, 4, 4), Imaging.PixelFormat.Format24bppRgb).Save(tiny, Imaging.ImageFormat.Jpeg)
+        Using recording = File.Create(Path.Combine(target, "long.r3v"))
+            For i As Integer = 1 To 1001
+                recording.Write(frameBytes, 0, frameBytes.Length \ 2)
+                If i > 1 Then File.Copy(tiny, Path.Combine(target, "long" & i.ToString("0000") & ".jpg"))
+            Next
+        End Using
+        Answering(Sub() Click(m, "btnVideoLoad_Click"), Path.Combine(target, "long.r3v") & "|Open")
+        For Each name In Directory.GetFiles(target, "long*")
+            File.Delete(name)
+        Next
+        Assert.Equal(1001, Field(m, "VideoTopicalFrame"))
+        m.sbVideo.Value = 1001
+        Assert.Equal(New Size(4, 4), m.LivePicture.Size)
+        Array.Clear(m.VideoDepths, 0, m.VideoDepths.Length)
     End Sub
 
 End Class

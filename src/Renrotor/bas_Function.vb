@@ -171,7 +171,7 @@ Module bas_Function
         Dim PointCount As Integer = 0
         'ermittel nun die grössten bei berechnnung auftretenden Werte
         Dim maxx As Integer = 0
-        Dim minx As Integer = 1000
+        Dim minx As Integer = Short.MaxValue
 
         Dim maxy As Integer = 0
         Dim miny As Integer = 1000
@@ -210,10 +210,10 @@ Module bas_Function
 
                     ' Both passes must compute scaledX and scaledY with the same formula, because
                     ' pass two uses the ranges found here as array offsets. Example: x 300, z 1000
-                    ' gives (300 - 212) * 990 * 0.0021 = 182.95, stored as 183 in the Short, then
-                    ' 1830 after the tenfold step.
-                    scaledY = ((DepthWidth \ 2) - y) * (z + datDistanceAdjustment) * datPosMapScale
-                    scaledX = (x - (DepthHeight \ 2)) * (z + datDistanceAdjustment) * datPosMapScale
+                    ' gives (300 - 256) * 990 * 0.0021 = 91.48, stored as 91 in the Short, then
+                    ' 910 after the tenfold step.
+                    scaledY = ((DepthHeight \ 2) - y) * (z + datDistanceAdjustment) * datPosMapScale
+                    scaledX = (x - (DepthWidth \ 2)) * (z + datDistanceAdjustment) * datPosMapScale
 
                     ' z * 10 is stored back into a Short, so fMaxDistance above 3276 overflows
                     ' here.
@@ -257,8 +257,8 @@ Module bas_Function
 
                     z = Depths(x, y)
 
-                    scaledY = ((DepthWidth \ 2) - y) * (z + datDistanceAdjustment) * datPosMapScale
-                    scaledX = (x - (DepthHeight \ 2)) * (z + datDistanceAdjustment) * datPosMapScale
+                    scaledY = ((DepthHeight \ 2) - y) * (z + datDistanceAdjustment) * datPosMapScale
+                    scaledX = (x - (DepthWidth \ 2)) * (z + datDistanceAdjustment) * datPosMapScale
 
                     z = Int(z * 10)
                     scaledX = Int(scaledX * 10)
@@ -408,7 +408,7 @@ Module bas_Function
         PrintLine(Dateinummer, fExportMinZ / 10, fExportMaxZ / 10)
 
         pbbar.Value = 0
-        pbbar.Maximum = DepthWidth
+        pbbar.Maximum = DepthHeight
         pbbar.Visible = True
 
         For y As Integer = 0 To DepthHeight - 1
@@ -805,6 +805,7 @@ Module bas_Function
             Next y
         Next x
 
+        Smoothresult = True
         Return Smoothresult
     End Function
 
@@ -933,8 +934,8 @@ Module bas_Function
         DepthWidth = FieldOfViewHeight ' HorizontalOF
         DepthHeight = FieldOfViewWidth 'VerticalOF 
 
-        Hz = DepthHeightR / (2 * Math.Tan(FieldOfViewHeight / 2))
-        Bz = DepthWidthR / (2 * Math.Tan(FieldOfViewWidth / 2))
+        Hz = DepthHeightR / (2 * Math.Tan((FieldOfViewHeight / 2) * (System.Math.PI / 180)))
+        Bz = DepthWidthR / (2 * Math.Tan((FieldOfViewWidth / 2) * (System.Math.PI / 180)))
 
 
         ' Offsets are taken from the centre of the 512 by 424 depth frame.
