@@ -361,7 +361,7 @@ Partial Public Class frm_Monitor
         InEvent = True
         Dim depthOK As Boolean = False
         Dim ColorOk As Boolean = False
-        Dim deapthFound As Boolean = False
+        Dim BodyIndexFound As Boolean = False
         Dim BodyFound As Boolean = False
 
 
@@ -379,7 +379,7 @@ Partial Public Class frm_Monitor
         End If
         If Not ImageHD.Checked Then
             Dim bodyIndexFrameReference As BodyIndexFrameReference = multiSourceFrame.BodyIndexFrameReference
-            deapthFound = RenrotorKinectV2GetBodyIndex(bodyIndexFrameReference)
+            BodyIndexFound = RenrotorKinectV2GetBodyIndex(bodyIndexFrameReference)
 
             Dim bodyFrameReference As BodyFrameReference = multiSourceFrame.BodyFrameReference
             BodyFound = RenrotorKinectV2GetBody(bodyFrameReference)
@@ -390,7 +390,7 @@ Partial Public Class frm_Monitor
             ' colorPoints, bodyIndexFrameData and colorFrameData by the same depth pixel. In HD
             ' mode the body frames are never read, so this composite is skipped and LivePicture
             ' comes from the HD bitmap.
-            If CloseFrame AndAlso ((depthOK) AndAlso (ColorOk) AndAlso (deapthFound) AndAlso (BodyFound)) Then
+            If CloseFrame AndAlso ((depthOK) AndAlso (ColorOk) AndAlso (BodyIndexFound) AndAlso (BodyFound)) Then
 
                 ' Uses rawDepthPixelData, not depths. depths is mirrored, flipped and smoothed
                 ' further down, but the mapper needs the unaltered sensor order.

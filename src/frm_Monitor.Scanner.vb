@@ -101,8 +101,8 @@ Partial Public Class frm_Monitor
         SpeedLoop_Depths = INI_Read_Integer("SpeedLoop", "Depths", 2)
         SpeedLoop_Combine = INI_Read_Integer("SpeedLoop", "Combine", 3)
 
-        UseBalaceBoard = INI_Read_Boolean("BalanceBoard", "UseBalanceBoard", False)
-        chkBalanceBoard.Visible = UseBalaceBoard
+        UseBalanceBoard = INI_Read_Boolean("BalanceBoard", "UseBalanceBoard", False)
+        chkBalanceBoard.Visible = UseBalanceBoard
 
         ' Calibration is stored in hundredths, so 1234 becomes 12.34.
         TL0 = INI_Read_Integer("BalanceBoard", "CalibrationTL0", 0) / 100
@@ -318,18 +318,18 @@ Partial Public Class frm_Monitor
 
         ' Format32bppArgb lays pixels out as B, G, R, A bytes, the same order as the Bgra32
         ' bitmap, so bytes copy straight across without conversion.
-        Dim sdsa As System.Drawing.Imaging.BitmapData = bmp.LockBits(ei, Drawing.Imaging.ImageLockMode.ReadWrite, Drawing.Imaging.PixelFormat.Format32bppArgb)
+        Dim bmpData As System.Drawing.Imaging.BitmapData = bmp.LockBits(ei, Drawing.Imaging.ImageLockMode.ReadWrite, Drawing.Imaging.PixelFormat.Format32bppArgb)
 
-        Dim ptr As IntPtr = sdsa.Scan0
+        Dim ptr As IntPtr = bmpData.Scan0
 
         ' The copy needs the image to fit the display buffer. A 512-wide image has a stride of
         ' 2048 bytes, and a background larger than displayWidth by displayHeight makes
         ' Marshal.Copy throw.
-        Dim numBytes As Integer = Math.Abs(sdsa.Stride) * bmp.Height
+        Dim numBytes As Integer = Math.Abs(bmpData.Stride) * bmp.Height
 
         Runtime.InteropServices.Marshal.Copy(ptr, BackgroundDisplayPixels, 0, numBytes)
 
-        bmp.UnlockBits(sdsa)
+        bmp.UnlockBits(bmpData)
         bmp.Dispose()
 
 

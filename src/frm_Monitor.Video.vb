@@ -136,8 +136,8 @@ Partial Public Class frm_Monitor
         If InEvent Then Exit Sub
         InEvent = True
 
-        'Recude Frames via Video Framerate
-        Static Recuder As Integer
+        'Reduce Frames via Video Framerate
+        Static Reducer As Integer
 
         Dim AllFramesReady As Boolean = False
         Dim ColorFrameReady As Boolean = False
@@ -155,11 +155,11 @@ Partial Public Class frm_Monitor
         End If
 
         'Ignored Frames for Framerate reducement
-        Recuder += 1
-        ' Recuder counts every arrived event and only every VideoFrameRate-th one is kept, every
+        Reducer += 1
+        ' Reducer counts every arrived event and only every VideoFrameRate-th one is kept, every
         ' fourth for FPS 3; it is Static, so the count carries over between recordings, and FPS 0
         ' would make Mod throw.
-        If Recuder Mod If(VideoFrameRate = 3, 4, VideoFrameRate) = 0 Then
+        If Reducer Mod If(VideoFrameRate = 3, 4, VideoFrameRate) = 0 Then
 
             'Next Frame
             VideoTopicalFrame += 1

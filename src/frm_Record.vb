@@ -176,7 +176,7 @@ Public Class frm_Record
         If INI_Read_Boolean("Settings", "CheckSaveNote", True) Then                       'Wenn Note abgefragt werden soll, Fragebox öffnen
             Dim Note As New frm_Note()
             Dim SNote As String = ""
-            If UseBalaceBoard Then
+            If UseBalanceBoard Then
                 SNote = SNote & "Front: " & frm_Monitor.lblBBTL.Text.ToString() & "        " & frm_Monitor.lblBBTR.Text.ToString() & vbNewLine
                 SNote = SNote & "Total:   " & frm_Monitor.lblBBTotal.Text.ToString() & vbNewLine
                 SNote = SNote & "Back : " & frm_Monitor.lblBBBL.Text.ToString() & "        " & frm_Monitor.lblBBBR.Text.ToString() & vbNewLine

@@ -24,7 +24,7 @@ Public Class frm_Vollbild
     Dim YAdd As Integer
     Dim XPos As Integer
     Dim YPos As Integer
-    Dim ProfileSenibility As Integer
+    Dim ProfileSensibility As Integer
     Public PictureMulti As Boolean
     ''' <summary>
     ''' 0 shows no overlay, 1 shows it on black, 2 shows it over the camera image.
@@ -74,7 +74,7 @@ Public Class frm_Vollbild
 
         ' Divisor for the profile offsets, 8 when the INI file has no value. Larger values flatten
         ' the curves.
-        ProfileSenibility = INI_Read_Integer("Display", "ProfileSensibility", 8)
+        ProfileSensibility = INI_Read_Integer("Display", "ProfileSensibility", 8)
 
         If isRunning Then
             btnStart.Enabled = False
@@ -383,7 +383,7 @@ Public Class frm_Vollbild
         End If
     End Sub
     Private Sub Profil_Zeigen()
-        If t Then Exit Sub
+        If InProfile Then Exit Sub
         Dim tmpBitmap As New Bitmap(DepthWidth, DepthHeight, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
         ' Mode 2 draws over a copy of the current display image. Modes 0 and 1 draw on a black
         ' 24-bit frame of depth size.
@@ -403,11 +403,11 @@ Public Class frm_Vollbild
                     Dim lRaw As Integer = frm_Monitor.depths(x + YPos * DepthWidth) * 1
                     If lRaw > 0 Then
                         ' Offset is the pointed depth minus this column's depth, divided by
-                        ' ProfileSenibility. With 1500 and 1420 at sensibility 8, that is 80/8 =
+                        ' ProfileSensibility. With 1500 and 1420 at sensibility 8, that is 80/8 =
                         ' 10, so cyan is drawn 10 rows below YPos. Nearer points plot lower.
                         Dim lValue As Integer = frm_Monitor.depths(XPos + YPos * DepthWidth) * 1 - lRaw
                         ' The Double result is rounded when it is stored back into the Integer.
-                        lValue = lValue * (1 / ProfileSenibility)
+                        lValue = lValue * (1 / ProfileSensibility)
                         If YPos + lValue > 0 And YPos + lValue + 1 < DepthHeight Then
                             tmpBitmap.SetPixel(x, YPos + lValue, Color.Cyan)
                             tmpBitmap.SetPixel(x, YPos + lValue + 1, Color.Cyan)
@@ -423,7 +423,7 @@ Public Class frm_Vollbild
                         ' The same depth difference, turned sideways: red is drawn that many
                         ' columns right of XPos.
                         Dim lValue As Integer = frm_Monitor.depths(XPos + YPos * DepthWidth) * 1 - lRaw
-                        lValue = lValue * (1 / ProfileSenibility)
+                        lValue = lValue * (1 / ProfileSensibility)
                         If XPos + lValue > 0 And XPos + 1 + lValue < DepthWidth Then
                             tmpBitmap.SetPixel(XPos + lValue, y, Color.Red)
                             tmpBitmap.SetPixel(XPos + 1 + lValue, y, Color.Red)
@@ -437,7 +437,7 @@ Public Class frm_Vollbild
             End Try
         End If
         imgProfile.Image = tmpBitmap
-        t = False
+        InProfile = False
     End Sub
     Private Sub imgProfile_Click(sender As Object, e As EventArgs) Handles imgProfile.Click
         If diet_insoles Then Exit Sub
@@ -524,7 +524,7 @@ Public Class frm_Vollbild
         End If
     End Sub
 
-    Private t As Boolean
+    Private InProfile As Boolean
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         btnReport.Tag = -1

@@ -54,7 +54,7 @@ Public Class FullscreenTests
         Using v As New frm_Vollbild
             SetField(v, "XPos", 100)
             SetField(v, "YPos", 100)
-            SetField(v, "ProfileSenibility", 8)
+            SetField(v, "ProfileSensibility", 8)
             v.PictureProfile = 1
             CallPrivate(v, "Profil_Zeigen")
             Dim p As Bitmap = v.imgProfile.Image

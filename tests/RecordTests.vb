@@ -82,12 +82,12 @@ Public Class RecordTests
 
         BodyScanV2.INI.INI_Write_String("Settings", "ExportQuality", "2")
         BodyScanV2.INI.INI_Write_Boolean("Settings", "CheckSaveNote", True)
-        UseBalaceBoard = True
+        UseBalanceBoard = True
         m.lblBBTotal.Text = "70.0"
         Try
             Answering(Sub() m.btnRecord_Click(m, EventArgs.Empty), "Save", "OK")
         Finally
-            UseBalaceBoard = False
+            UseBalanceBoard = False
         End Try
         Assert.Contains("Total:   70.0", File.ReadAllText(client & "1_2_Note.txt"))
         lines = File.ReadAllLines(client & "1_2_P.dat")

@@ -33,7 +33,7 @@ Module bas_Function
     Public diet_bmi As String
     Public diet_kg As String
     Public diet_height As String
-    Public UseBalaceBoard As Boolean
+    Public UseBalanceBoard As Boolean
 
     Public load_measurement As Boolean
     Public Const minDistancePLY As Integer = -10
