@@ -29,14 +29,14 @@ Partial Public Class frm_Monitor
 
         Else
             ' The folder is stored even if the file name is left blank and nothing is saved.
-            INI_Write_String("Settings", "ExportPath", objFBD.SelectedPath.ToString)
+            INI_Write_String("Settings", "ExportPath", objFBD.SelectedPath)
             Filename = InputBox("Please input Filename", "Renrotor", "")
             If Trim(Filename) = "" Then Exit Sub
 
 
             ' A path that already ends in a backslash, such as a drive root, gets no second
             ' separator.
-            If objFBD.SelectedPath.ToString.Substring(Len(objFBD.SelectedPath.ToString) - 1) = "\" Then
+            If objFBD.SelectedPath.Substring(Len(objFBD.SelectedPath) - 1) = "\" Then
                 Filename = objFBD.SelectedPath & Filename
             Else
                 Filename = objFBD.SelectedPath & IO.Path.DirectorySeparatorChar & Filename
@@ -45,7 +45,7 @@ Partial Public Class frm_Monitor
             Cursor.Current = Cursors.WaitCursor
             ' The distance limits are passed multiplied by 10. This writes Filename.r3d. Below,
             ' the live picture goes to Filename1.jpg and the displayed image to Filename2.jpg.
-            Dim okay As Boolean = (Renrotor.CompareSave(depths, TopicalDistanceMin * 10, TopicalDistanceMax * 10, Filename & ".r3d", pbStatus))
+            Renrotor.CompareSave(depths, TopicalDistanceMin * 10, TopicalDistanceMax * 10, Filename & ".r3d", pbStatus)
 
             Picture = LivePicture
             If Not Picture Is Nothing AndAlso Picture.Width > 0 Then
@@ -578,10 +578,10 @@ Partial Public Class frm_Monitor
     ''' 1.23 kg is written as " 123".
     ''' </summary>
     Private Sub Set0_Click(sender As Object, e As EventArgs) Handles Set0.Click
-        TL0 = ws.BalanceBoardState.SensorValuesKg.TopLeft.ToString
-        TR0 = ws.BalanceBoardState.SensorValuesKg.TopRight.ToString
-        BL0 = ws.BalanceBoardState.SensorValuesKg.BottomLeft.ToString
-        BR0 = ws.BalanceBoardState.SensorValuesKg.BottomRight.ToString
+        TL0 = ws.BalanceBoardState.SensorValuesKg.TopLeft
+        TR0 = ws.BalanceBoardState.SensorValuesKg.TopRight
+        BL0 = ws.BalanceBoardState.SensorValuesKg.BottomLeft
+        BR0 = ws.BalanceBoardState.SensorValuesKg.BottomRight
         TT0 = ws.BalanceBoardState.WeightKg
         INI_Write_String("BalanceBoard", "CalibrationTL0", Str(TL0 * 100))
         INI_Write_String("BalanceBoard", "CalibrationTR0", Str(TR0 * 100))

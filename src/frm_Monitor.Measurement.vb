@@ -510,7 +510,7 @@ Partial Public Class frm_Monitor
             End If
             ' Drops the last 4 characters, assumed to be ".r3d". Example: C:\x\scan.r3d becomes
             ' C:\x\scan, and the images are then scan1.jpg and scan2.jpg.
-            Path = Path.ToString.Substring(0, Len(Path.ToString) - 4)
+            Path = Path.Substring(0, Len(Path) - 4)
         End If
         Cursor.Current = Cursors.WaitCursor
         ' Replaces depths with the loaded scan, so the markers, tare and differences now read from

@@ -30,7 +30,7 @@ Partial Public Class frm_Monitor
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         ' Saves the current depths array with the scaled limits. Progress is reported through
         ' pbStatus.
-        Dim result As Boolean = Renrotor.CompareSave(depths, TopicalDistanceMin * 10, TopicalDistanceMax * 10, mySWFileName, pbStatus)
+        Renrotor.CompareSave(depths, TopicalDistanceMin * 10, TopicalDistanceMax * 10, mySWFileName, pbStatus)
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
 
@@ -97,7 +97,7 @@ Partial Public Class frm_Monitor
         Dim bmp As Bitmap
         Dim outStream As New System.IO.MemoryStream()
         Dim enc As Windows.Media.Imaging.BitmapEncoder = New Windows.Media.Imaging.BmpBitmapEncoder()
-        enc.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(CType(writeBmp, System.Windows.Media.Imaging.BitmapSource)))
+        enc.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(writeBmp))
         enc.Save(outStream)
         bmp = New Bitmap(outStream)
         Return bmp
@@ -109,7 +109,7 @@ Partial Public Class frm_Monitor
         ' The stream stays open for the bitmap's life, as GDI+ needs.
         Dim outStream As New System.IO.MemoryStream()
         Dim enc As Windows.Media.Imaging.BitmapEncoder = New Windows.Media.Imaging.BmpBitmapEncoder()
-        enc.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(CType(BitmapImage, System.Windows.Media.Imaging.BitmapSource)))
+        enc.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(BitmapImage))
         enc.Save(outStream)
         bmp = New Bitmap(outStream)
         Return bmp
@@ -119,7 +119,7 @@ Partial Public Class frm_Monitor
         Dim bImg As New System.Windows.Media.Imaging.BitmapImage()
         Using stream As New System.IO.MemoryStream()
             Dim encoder As New System.Windows.Media.Imaging.PngBitmapEncoder()
-            encoder.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(CType(wbm, System.Windows.Media.Imaging.BitmapSource)))
+            encoder.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(wbm))
             encoder.Save(stream)
             bImg.BeginInit()
 

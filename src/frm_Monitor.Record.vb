@@ -185,9 +185,9 @@ Partial Public Class frm_Monitor
                 pRowX = (y * RecordImage.Width + x) * 3
                 ' The first byte of a Format24bppRgb pixel is blue, so the high part lands in blue
                 ' and the low part lands in red.
-                rgbValuesX(pRowX) = Int(BYTEabove)
-                rgbValuesX(pRowX + 1) = Int(BYTEmiddle)
-                rgbValuesX(pRowX + 2) = Int(BYTEunder)
+                rgbValuesX(pRowX) = BYTEabove
+                rgbValuesX(pRowX + 1) = BYTEmiddle
+                rgbValuesX(pRowX + 2) = BYTEunder
 
             Next
         Next
@@ -460,9 +460,9 @@ Partial Public Class frm_Monitor
                 End Select
 
                 Pixelindex = (RowIndex * RecordImage.Width + ColumnIndex) * 3
-                RGB(Pixelindex) = Int(blue)
-                RGB(Pixelindex + 1) = Int(green)
-                RGB(Pixelindex + 2) = Int(red)
+                RGB(Pixelindex) = blue
+                RGB(Pixelindex + 1) = green
+                RGB(Pixelindex + 2) = red
 
             Next
         Next
@@ -482,9 +482,9 @@ Partial Public Class frm_Monitor
                         red = Distance
 
                         Pixelindex = (LineIndex * RecordImage.Width + ColumnIndex) * 3
-                        RGB(Pixelindex) = Int(blue)
-                        RGB(Pixelindex + 1) = Int(green)
-                        RGB(Pixelindex + 2) = Int(red)
+                        RGB(Pixelindex) = blue
+                        RGB(Pixelindex + 1) = green
+                        RGB(Pixelindex + 2) = red
                     End If
                 Next
             Next

@@ -186,9 +186,8 @@ Partial Public Class frm_Monitor
         Me.Top = INI_Read_Integer("DisplayMonitor", "Top", 10)
         Me.Width = INI_Read_Integer("DisplayMonitor", "Width", 1000)
         Me.Height = INI_Read_Integer("DisplayMonitor", "Height", 660)
-        ' 2 is the numeric value of FormWindowState.Maximized. Bounds are set first so the
-        ' restored size is kept.
-        If INI_Read_Integer("DisplayMonitor", "WindowState", 0) = 2 Then Me.WindowState = FormWindowState.Maximized
+        ' Bounds are set first so the restored size is kept.
+        If INI_Read_Integer("DisplayMonitor", "WindowState", 0) = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Maximized
 
         InitScanner()
 

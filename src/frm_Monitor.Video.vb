@@ -395,7 +395,7 @@ Partial Public Class frm_Monitor
             btnVideoSave.Enabled = True
             btnRecord.Enabled = True
 
-            lblFrame.Text = "1" & " / " & CStr(VideoTopicalFrame)
+            lblFrame.Text = "1" & " / " & VideoTopicalFrame
             sbVideo.Maximum = VideoTopicalFrame
             sbVideo.Value = 1
 
@@ -565,7 +565,7 @@ Partial Public Class frm_Monitor
         If fd.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
         'write back to ini
-        INI.bas_INI_Function.INI_Write_String("Settings", "ExportPath", fd.SelectedPath.ToString)
+        INI.bas_INI_Function.INI_Write_String("Settings", "ExportPath", fd.SelectedPath)
 
         ' get filename
         filename = InputBox("Please input Filename", "Renrotor", "")
@@ -575,7 +575,7 @@ Partial Public Class frm_Monitor
         End If
 
         ' Adds a separator only when the chosen folder does not already end with one.
-        If fd.SelectedPath.ToString.Substring(Len(fd.SelectedPath.ToString) - 1) = "\" Then
+        If fd.SelectedPath.Substring(Len(fd.SelectedPath) - 1) = "\" Then
             filename = fd.SelectedPath & filename
         Else
             filename = fd.SelectedPath & IO.Path.DirectorySeparatorChar & filename
@@ -645,7 +645,7 @@ Partial Public Class frm_Monitor
 
         ' Removes the last four characters and expects an extension like .r3v, because the
         ' pictures are named from the same base.
-        Filename = Filename.ToString.Substring(0, Len(Filename.ToString) - 4)
+        Filename = Filename.Substring(0, Len(Filename) - 4)
 
         ' load file
         Cursor.Current = Cursors.WaitCursor

@@ -3,7 +3,6 @@ Imports Microsoft.Kinect
 Imports System.Windows.Media
 Imports System.Windows.Media.Imaging
 Imports TouchlessLib
-Imports WebEye = AxShockwaveFlashObjects
 
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _

@@ -93,35 +93,35 @@ Public Class frm_Record
         Select Case ExportQuality
             Case 0
                 PrintLine(MemoryFileNumber, DepthHeight, DepthWidth)
-                PrintLine(MemoryFileNumber, MAX * 1, MIN * 1)
+                PrintLine(MemoryFileNumber, MAX, MIN)
                 For Y = 0 To DepthHeight - 1
                     pbStatus.Value = Y
                     For X = 0 To DepthWidth - 1
                         ' Empty pixels take the farthest depth, so they are written as 0.
                         If DepthGrid(X, Y) = 0 Then DepthGrid(X, Y) = MIN
-                        Print(MemoryFileNumber, Int((MIN - DepthGrid(X, Y)) * 1))
+                        Print(MemoryFileNumber, MIN - DepthGrid(X, Y))
                     Next X
                 Next Y
             Case 1
                 ' With 424 x 512 this gives 212 and 256, the same number of rows (Y = 1, 3 … 423)
                 ' and columns (X = 0, 2 … 510) the Step 2 loops write.
                 PrintLine(MemoryFileNumber, Int(DepthHeight / 2), Int(DepthWidth / 2))
-                PrintLine(MemoryFileNumber, MAX * 1, MIN * 1)
+                PrintLine(MemoryFileNumber, MAX, MIN)
                 For Y = 1 To DepthHeight - 1 Step 2
                     pbStatus.Value = Y
                     For X = 0 To DepthWidth - 1 Step 2
                         If DepthGrid(X, Y) = 0 Then DepthGrid(X, Y) = MIN
-                        Print(MemoryFileNumber, Int((MIN - DepthGrid(X, Y)) * 1))
+                        Print(MemoryFileNumber, MIN - DepthGrid(X, Y))
                     Next X
                 Next Y
             Case 2 'Every forth pixel will be saved
                 PrintLine(MemoryFileNumber, Int(DepthHeight / 4), Int(DepthWidth / 4))
-                PrintLine(MemoryFileNumber, MAX * 1, MIN * 1)
+                PrintLine(MemoryFileNumber, MAX, MIN)
                 For Y = 1 To DepthHeight - 1 Step 4
                     pbStatus.Value = Y
                     For X = 0 To DepthWidth - 1 Step 4
                         If DepthGrid(X, Y) = 0 Then DepthGrid(X, Y) = MIN
-                        Print(MemoryFileNumber, Int((MIN - DepthGrid(X, Y)) * 1))
+                        Print(MemoryFileNumber, MIN - DepthGrid(X, Y))
                     Next X
                 Next Y
         End Select
@@ -177,15 +177,15 @@ Public Class frm_Record
             Dim Note As New frm_Note()
             Dim SNote As String = ""
             If UseBalanceBoard Then
-                SNote = SNote & "Front: " & frm_Monitor.lblBBTL.Text.ToString() & "        " & frm_Monitor.lblBBTR.Text.ToString() & vbNewLine
-                SNote = SNote & "Total:   " & frm_Monitor.lblBBTotal.Text.ToString() & vbNewLine
-                SNote = SNote & "Back : " & frm_Monitor.lblBBBL.Text.ToString() & "        " & frm_Monitor.lblBBBR.Text.ToString() & vbNewLine
-                SNote = SNote & "COG: Left/Right" & frm_Monitor.cog_horizental.Text.ToString() & " Front/Back " & frm_Monitor.cog_vertikal.Text.ToString() & vbNewLine
+                SNote = SNote & "Front: " & frm_Monitor.lblBBTL.Text & "        " & frm_Monitor.lblBBTR.Text & vbNewLine
+                SNote = SNote & "Total:   " & frm_Monitor.lblBBTotal.Text & vbNewLine
+                SNote = SNote & "Back : " & frm_Monitor.lblBBBL.Text & "        " & frm_Monitor.lblBBBR.Text & vbNewLine
+                SNote = SNote & "COG: Left/Right" & frm_Monitor.cog_horizental.Text & " Front/Back " & frm_Monitor.cog_vertikal.Text & vbNewLine
             End If
             If frm_Monitor.grpMeasure.Visible Then
-                SNote = SNote & "LU: " & frm_Monitor.lblLeftUp.Text.ToString() & " | U: " & frm_Monitor.lblDiffUp.Text.ToString() & " | RU: " & frm_Monitor.lblRightUp.Text.ToString() & vbNewLine
-                SNote = SNote & "    " & frm_Monitor.lblDiffLeft.Text.ToString() & "         |          |        " & frm_Monitor.lblDiffRight.Text.ToString() & vbNewLine
-                SNote = SNote & "LD: " & frm_Monitor.lblLeftDown.Text.ToString() & " | D: " & frm_Monitor.lblDiffDown.Text.ToString() & " | RD:" & frm_Monitor.lblRightDown.Text.ToString() & vbNewLine
+                SNote = SNote & "LU: " & frm_Monitor.lblLeftUp.Text & " | U: " & frm_Monitor.lblDiffUp.Text & " | RU: " & frm_Monitor.lblRightUp.Text & vbNewLine
+                SNote = SNote & "    " & frm_Monitor.lblDiffLeft.Text & "         |          |        " & frm_Monitor.lblDiffRight.Text & vbNewLine
+                SNote = SNote & "LD: " & frm_Monitor.lblLeftDown.Text & " | D: " & frm_Monitor.lblDiffDown.Text & " | RD:" & frm_Monitor.lblRightDown.Text & vbNewLine
             End If
             Note.TextBox.Text = SNote
             Note.ShowDialog()
@@ -260,11 +260,7 @@ Public Class frm_Record
     End Sub
 
     Private Sub imgAnzeige_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles imgAnzeige.MouseMove
-        Dim bmp As Bitmap
-
         If Not IsNothing(imgAnzeige.Image) Then
-            bmp = New Bitmap(imgAnzeige.Image)
-            bmp.Dispose()
             ' Mouse position is used directly as a depth index, which only holds while the shown
             ' picture maps 1:1 to the 512 x 424 grid. Errors from other positions are swallowed.
             ' Example: 1234 shows "123.4 cm".
@@ -343,7 +339,7 @@ Public Class frm_Record
         If lCRLF Then
             PrintLine(file, "ply")
             PrintLine(file, "format ascii 1.0")
-            PrintLine(file, "comment Created by Renrotor v" & Application.ProductVersion.ToString())
+            PrintLine(file, "comment Created by Renrotor v" & Application.ProductVersion)
             PrintLine(file, "element vertex " & lCounter.ToString())
             PrintLine(file, "property float x")
             PrintLine(file, "property float y")
@@ -353,7 +349,7 @@ Public Class frm_Record
         Else
             Print(file, "ply" & vbLf)
             Print(file, "format ascii 1.0" & vbLf)
-            Print(file, "comment Created by Renrotor v" & Application.ProductVersion.ToString() & vbLf)
+            Print(file, "comment Created by Renrotor v" & Application.ProductVersion & vbLf)
             Print(file, "element vertex " & lCounter.ToString() & vbLf)
             Print(file, "property float x" & vbLf)
             Print(file, "property float y" & vbLf)
@@ -469,7 +465,7 @@ Public Class frm_Record
         If lCRLF Then
             PrintLine(file, "ply")
             PrintLine(file, "format ascii 1.0")
-            PrintLine(file, "comment Created by Renrotor v" & Application.ProductVersion.ToString())
+            PrintLine(file, "comment Created by Renrotor v" & Application.ProductVersion)
             PrintLine(file, "element vertex " & lCounter.ToString())
             PrintLine(file, "property float x")
             PrintLine(file, "property float y")
@@ -482,7 +478,7 @@ Public Class frm_Record
         Else
             Print(file, "ply" & vbLf)
             Print(file, "format ascii 1.0" & vbLf)
-            Print(file, "comment Created by Renrotor v" & Application.ProductVersion.ToString() & vbLf)
+            Print(file, "comment Created by Renrotor v" & Application.ProductVersion & vbLf)
             Print(file, "element vertex " & lCounter.ToString() & vbLf)
             Print(file, "property float x" & vbLf)
             Print(file, "property float y" & vbLf)
@@ -593,7 +589,6 @@ Public Class frm_Record
         Dim pFileNameClient As String = Trim(frm_Monitor.lblPath.Text) & "1_" & Trim(frm_Monitor.lblRecordsetNumber.Text) & "_P"
         Dim pFileNameServer As String = System.IO.Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath) & "\Measure3D.dat"
         Dim img As Image = imgColor.Image
-        Dim bResult As Boolean = False
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -602,7 +597,7 @@ Public Class frm_Record
         pbStatus.Maximum = DepthHeight
         pbStatus.Visible = True
 
-        bResult = CompareSave(depthsCopy, MinDistance, MaxDistance, pFileNameServer, pbStatus)
+        CompareSave(depthsCopy, MinDistance, MaxDistance, pFileNameServer, pbStatus)
 
         FileCopy(pFileNameServer, pFileNameClient & ".r3d")
 

@@ -51,28 +51,28 @@ Public Class frm_Settings
         chkMultiMeasurement.Checked = INI_Read_Boolean("Settings", "MultiMeasurement", True)
         chkExpertDisplay.Checked = INI_Read_Boolean("Settings", "ExpertDisplay", False)
 
-        txtDistanceMin1.Text = INI_Read_Integer("Distance", "DistanceLowSet1", CStr(75))
-        txtDistanceMin2.Text = INI_Read_Integer("Distance", "DistanceLowSet2", CStr(75))
-        txtDistanceMax1.Text = INI_Read_Integer("Distance", "DistanceHighSet1", CStr(100))
-        txtDistanceMax2.Text = INI_Read_Integer("Distance", "DistanceHighSet2", CStr(150))
+        txtDistanceMin1.Text = INI_Read_Integer("Distance", "DistanceLowSet1", 75)
+        txtDistanceMin2.Text = INI_Read_Integer("Distance", "DistanceLowSet2", 75)
+        txtDistanceMax1.Text = INI_Read_Integer("Distance", "DistanceHighSet1", 100)
+        txtDistanceMax2.Text = INI_Read_Integer("Distance", "DistanceHighSet2", 150)
         ' The stored value must lie within the track bar's range (Minimum 1, default Maximum 10).
         ' Otherwise setting Value throws and Load stops here.
-        trkProfile.Value = INI_Read_Integer("Display", "ProfileSensibility", CStr(8))
+        trkProfile.Value = INI_Read_Integer("Display", "ProfileSensibility", 8)
         ' The value is a position in Centimeters, Inches, Meters, Feet, so reordering those items
         ' changes the meaning of saved files.
-        cmbUnits.SelectedIndex = INI_Read_Integer("Distance", "Units", CStr(0))
+        cmbUnits.SelectedIndex = INI_Read_Integer("Distance", "Units", 0)
 
-        txtSmoothCount.Text = INI_Read_Integer("Settings", "SmoothCount", CStr(4))
+        txtSmoothCount.Text = INI_Read_Integer("Settings", "SmoothCount", 4)
 
         chkShowAdvanceVollbild.Checked = INI_Read_Boolean("Settings", "AdvanceFullscreenFunctions", True)
         chkShowFlash.Checked = INI_Read_Boolean("Settings", "FullscreenShowFlash", True)
         chkFlash.Checked = INI_Read_Boolean("Settings", "FullscreenBMIFlash", False)
 
-        txtAutoStart.Text = INI_Read_Integer("Settings", "AutoReStart", CStr(0))
+        txtAutoStart.Text = INI_Read_Integer("Settings", "AutoReStart", 0)
 
-        txtAutoBMIReport.Text = INI_Read_Integer("Settings", "BMIReportAuto", CStr(-1))
-        txtAutoBMIDisplay.Text = INI_Read_Integer("Settings", "BMIReportDisplay", CStr(-1))
-        txtPromille.Text = INI_Read_Integer("Settings", "BMIReportPromille", CStr(20))
+        txtAutoBMIReport.Text = INI_Read_Integer("Settings", "BMIReportAuto", -1)
+        txtAutoBMIDisplay.Text = INI_Read_Integer("Settings", "BMIReportDisplay", -1)
+        txtPromille.Text = INI_Read_Integer("Settings", "BMIReportPromille", 20)
 
         chkMirror.Checked = INI_Read_Boolean("Settings", "DisplayMirror", True)
         chkFlip.Checked = INI_Read_Boolean("Settings", "DisplayFlip", False)
@@ -81,7 +81,7 @@ Public Class frm_Settings
 
 
         ' 0 = 100 %, 1 = 50 %, 2 = 25 %. Any other value leaves every quality radio unchecked.
-        tmpvalue = INI_Read_Integer("Settings", "ExportQuality", CStr(1))
+        tmpvalue = INI_Read_Integer("Settings", "ExportQuality", 1)
         Select Case tmpvalue
             Case 0
                 rdo_Quality_100.Checked = True
@@ -92,12 +92,12 @@ Public Class frm_Settings
         End Select
 
         chkUseBalanceBoard.Checked = INI_Read_Boolean("BalanceBoard", "UseBalanceBoard", False)
-        cog_Sensibility.Text = INI_Read_Integer("BalanceBoard", "cogSensibility", CStr(250))
+        cog_Sensibility.Text = INI_Read_Integer("BalanceBoard", "cogSensibility", 250)
 
 
-        txtRecordTime.Text = INI_Read_Integer("Video", "RecordTime", CStr(10))
+        txtRecordTime.Text = INI_Read_Integer("Video", "RecordTime", 10)
 
-        tmpvalue = INI_Read_Integer("Video", "FPS", CStr(1))
+        tmpvalue = INI_Read_Integer("Video", "FPS", 1)
         ' FPS is stored 1-based (1 = 100 %, 2 = 50 %, 3 = 25 %), unlike ExportQuality. The radio
         ' names do not match their captions; the captions are what the stored value means.
         Select Case tmpvalue - 1
@@ -110,30 +110,30 @@ Public Class frm_Settings
         End Select
 
         chkUseCombine.Checked = INI_Read_Boolean("Combine", "UseCombine", False)
-        txtCombineXFaktor.Text = INI_Read_Integer("Combine", "XFactor", CStr(100))
-        txtCombineYFaktor.Text = INI_Read_Integer("Combine", "YFactor", CStr(100))
+        txtCombineXFaktor.Text = INI_Read_Integer("Combine", "XFactor", 100)
+        txtCombineYFaktor.Text = INI_Read_Integer("Combine", "YFactor", 100)
 
-        txtFrameReadyLoop.Text = INI_Read_Integer("SpeedLoop", "FrameReady", CStr(4))
-        txtDepthsLoop.Text = INI_Read_Integer("SpeedLoop", "Depths", CStr(2))
-        txtCombineLoop.Text = INI_Read_Integer("SpeedLoop", "Combine", CStr(3))
+        txtFrameReadyLoop.Text = INI_Read_Integer("SpeedLoop", "FrameReady", 4)
+        txtDepthsLoop.Text = INI_Read_Integer("SpeedLoop", "Depths", 2)
+        txtCombineLoop.Text = INI_Read_Integer("SpeedLoop", "Combine", 3)
 
         chkSideCam.Checked = INI_Read_Boolean("SideCam", "Use", False)
         chkPodoCam.Checked = INI_Read_Boolean("PodoCam", "Use", False)
 
-        tmpvalue = INI_Read_Integer("SideCam", "CameraNr", CStr(0))
+        tmpvalue = INI_Read_Integer("SideCam", "CameraNr", 0)
         ' A saved index past the end of the current list is ignored, leaving no selection. With no
         ' webcam, index 0 selects the "No Webcam found" entry.
         If tmpvalue <= SideCamList.Items.Count - 1 Then
             SideCamList.SelectedIndex = tmpvalue
         End If
 
-        tmpvalue = INI_Read_Integer("PodoCam", "CameraNr", CStr(0))
+        tmpvalue = INI_Read_Integer("PodoCam", "CameraNr", 0)
         If tmpvalue <= PodoCamList.Items.Count - 1 Then
             PodoCamList.SelectedIndex = tmpvalue
         End If
 
-        CamWidth.Text = INI_Read_Integer("Cam", "Width", CStr(640))
-        CamHeight.Text = INI_Read_Integer("Cam", "Height", CStr(480))
+        CamWidth.Text = INI_Read_Integer("Cam", "Width", 640)
+        CamHeight.Text = INI_Read_Integer("Cam", "Height", 480)
 
     End Sub
 
@@ -153,22 +153,22 @@ Public Class frm_Settings
         INI_Write_Boolean("Settings", "ExpertDisplay", chkExpertDisplay.Checked)
 
 
-        INI_Write_String("Distance", "DistanceLowSet1", CStr(txtDistanceMin1.Text))
-        INI_Write_String("Distance", "DistanceLowSet2", CStr(txtDistanceMin2.Text))
-        INI_Write_String("Distance", "DistanceHighSet1", CStr(txtDistanceMax1.Text))
-        INI_Write_String("Distance", "DistanceHighSet2", CStr(txtDistanceMax2.Text))
+        INI_Write_String("Distance", "DistanceLowSet1", txtDistanceMin1.Text)
+        INI_Write_String("Distance", "DistanceLowSet2", txtDistanceMin2.Text)
+        INI_Write_String("Distance", "DistanceHighSet1", txtDistanceMax1.Text)
+        INI_Write_String("Distance", "DistanceHighSet2", txtDistanceMax2.Text)
         INI_Write_String("Display", "ProfileSensibility", CStr(trkProfile.Value))
-        trkProfile.Value = INI_Read_Integer("Display", "ProfileSensibility", CStr(8))
+        trkProfile.Value = INI_Read_Integer("Display", "ProfileSensibility", 8)
         INI_Write_String("Distance", "Units", CStr(Me.cmbUnits.SelectedIndex))
-        INI_Write_String("Settings", "SmoothCount", CStr(txtSmoothCount.Text))
+        INI_Write_String("Settings", "SmoothCount", txtSmoothCount.Text)
         INI_Write_Boolean("Settings", "AdvanceFullscreenFunctions", chkShowAdvanceVollbild.Checked)
         INI_Write_Boolean("Settings", "FullscreenShowFlash", chkShowFlash.Checked)
         INI_Write_Boolean("Settings", "FullscreenBMIFlash", chkFlash.Checked)
-        INI_Write_String("Settings", "AutoReStart", CStr(txtAutoStart.Text))
+        INI_Write_String("Settings", "AutoReStart", txtAutoStart.Text)
 
-        INI_Write_String("Settings", "BMIReportAuto", CStr(txtAutoBMIReport.Text))
-        INI_Write_String("Settings", "BMIReportDisplay", CStr(txtAutoBMIDisplay.Text))
-        INI_Write_String("Settings", "BMIReportPromille", CStr(txtPromille.Text))
+        INI_Write_String("Settings", "BMIReportAuto", txtAutoBMIReport.Text)
+        INI_Write_String("Settings", "BMIReportDisplay", txtAutoBMIDisplay.Text)
+        INI_Write_String("Settings", "BMIReportPromille", txtPromille.Text)
 
         INI_Write_Boolean("Settings", "DisplayMirror", chkMirror.Checked)
         INI_Write_Boolean("Settings", "DisplayFlip", chkFlip.Checked)
@@ -192,9 +192,9 @@ Public Class frm_Settings
 
 
         INI_Write_Boolean("BalanceBoard", "UseBalanceBoard", chkUseBalanceBoard.Checked)
-        INI_Write_String("BalanceBoard", "cogSensibility", CStr(cog_Sensibility.Text))
+        INI_Write_String("BalanceBoard", "cogSensibility", cog_Sensibility.Text)
 
-        INI_Write_String("Video", "RecordTime", CStr(txtRecordTime.Text))
+        INI_Write_String("Video", "RecordTime", txtRecordTime.Text)
 
         ' tmpvalue still holds the ExportQuality index from above. If no video radio is checked,
         ' that index is what gets written as FPS.
@@ -205,12 +205,12 @@ Public Class frm_Settings
 
 
         INI_Write_Boolean("Combine", "UseCombine", chkUseCombine.Checked)
-        INI_Write_String("Combine", "XFactor", CStr(txtCombineXFaktor.Text))
-        INI_Write_String("Combine", "YFactor", CStr(txtCombineYFaktor.Text))
+        INI_Write_String("Combine", "XFactor", txtCombineXFaktor.Text)
+        INI_Write_String("Combine", "YFactor", txtCombineYFaktor.Text)
 
-        INI_Write_String("SpeedLoop", "FrameReady", CStr(txtFrameReadyLoop.Text))
-        INI_Write_String("SpeedLoop", "Depths", CStr(txtDepthsLoop.Text))
-        INI_Write_String("SpeedLoop", "Combine", CStr(txtCombineLoop.Text))
+        INI_Write_String("SpeedLoop", "FrameReady", txtFrameReadyLoop.Text)
+        INI_Write_String("SpeedLoop", "Depths", txtDepthsLoop.Text)
+        INI_Write_String("SpeedLoop", "Combine", txtCombineLoop.Text)
 
         INI_Write_Boolean("SideCam", "Use", chkSideCam.Checked)
         INI_Write_Boolean("PodoCam", "Use", chkPodoCam.Checked)

@@ -19,13 +19,13 @@ Public Class frm_SettingsPLY
 
         ' Key names must match those read in the Load handler. PLYViewerEXE holds the viewer
         ' executable, while PLYViewerPath holds the exchange folder from txtPLYPath.
-        bas_INI_Function.INI_Write_String("PLYSettings", "PLYViewerEXE", txtMeshLabPath.Text.ToString)
-        bas_INI_Function.INI_Write_String("PLYSettings", "PLYViewerPath", txtPLYPath.Text.ToString)
+        bas_INI_Function.INI_Write_String("PLYSettings", "PLYViewerEXE", txtMeshLabPath.Text)
+        bas_INI_Function.INI_Write_String("PLYSettings", "PLYViewerPath", txtPLYPath.Text)
 
-        bas_INI_Function.INI_Write_String("PLYSettings", "PLYServerEXE", txtMeshLabServerPath.Text.ToString)
-        bas_INI_Function.INI_Write_String("PLYSettings", "PLYServerScript", txtMeshLabServerScript.Text.ToString)
-        bas_INI_Function.INI_Write_String("PLYSettings", "PLYServerExport", txtMeshLabServerExport.Text.ToString)
-        bas_INI_Function.INI_Write_String("PLYSettings", "PLYServerExportParameter", txtMeshLabServerExportParameter.Text.ToString)
+        bas_INI_Function.INI_Write_String("PLYSettings", "PLYServerEXE", txtMeshLabServerPath.Text)
+        bas_INI_Function.INI_Write_String("PLYSettings", "PLYServerScript", txtMeshLabServerScript.Text)
+        bas_INI_Function.INI_Write_String("PLYSettings", "PLYServerExport", txtMeshLabServerExport.Text)
+        bas_INI_Function.INI_Write_String("PLYSettings", "PLYServerExportParameter", txtMeshLabServerExportParameter.Text)
 
         bas_INI_Function.INI_Write_Boolean("PLYSettings", "CRLF", chkCrLf.Checked)
         bas_INI_Function.INI_Write_Boolean("PLYSettings", "ShowConvertButton", chkShowConvertButton.Checked)

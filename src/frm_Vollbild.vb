@@ -388,8 +388,7 @@ Public Class frm_Vollbild
         ' Mode 2 draws over a copy of the current display image. Modes 0 and 1 draw on a black
         ' 24-bit frame of depth size.
         If PictureProfile = 2 Then
-            Dim img_Display As New Bitmap(imgDisplay.Image)
-            tmpBitmap = img_Display
+            tmpBitmap = New Bitmap(imgDisplay.Image)
         End If
         ' This exit leaves imgProfile unchanged, unlike the depth-range check further down.
         If XPos > DepthWidth - 1 Or XPos < 1 Or YPos > DepthHeight - 1 Or YPos < 0 Then Exit Sub
@@ -400,12 +399,12 @@ Public Class frm_Vollbild
                 'Horizontal
                 For x As Integer = 1 To DepthWidth - 1
                     tmpBitmap.SetPixel(x, YPos, Color.White)
-                    Dim lRaw As Integer = frm_Monitor.depths(x + YPos * DepthWidth) * 1
+                    Dim lRaw As Integer = frm_Monitor.depths(x + YPos * DepthWidth)
                     If lRaw > 0 Then
                         ' Offset is the pointed depth minus this column's depth, divided by
                         ' ProfileSensibility. With 1500 and 1420 at sensibility 8, that is 80/8 =
                         ' 10, so cyan is drawn 10 rows below YPos. Nearer points plot lower.
-                        Dim lValue As Integer = frm_Monitor.depths(XPos + YPos * DepthWidth) * 1 - lRaw
+                        Dim lValue As Integer = frm_Monitor.depths(XPos + YPos * DepthWidth) - lRaw
                         ' The Double result is rounded when it is stored back into the Integer.
                         lValue = lValue * (1 / ProfileSensibility)
                         If YPos + lValue > 0 And YPos + lValue + 1 < DepthHeight Then
@@ -418,11 +417,11 @@ Public Class frm_Vollbild
                 'Vertikal
                 For y As Integer = 1 To DepthHeight - 1
                     tmpBitmap.SetPixel(XPos, y, Color.White)
-                    Dim lRaw As Integer = frm_Monitor.depths(XPos + y * DepthWidth) * 1
+                    Dim lRaw As Integer = frm_Monitor.depths(XPos + y * DepthWidth)
                     If lRaw > 0 Then
                         ' The same depth difference, turned sideways: red is drawn that many
                         ' columns right of XPos.
-                        Dim lValue As Integer = frm_Monitor.depths(XPos + YPos * DepthWidth) * 1 - lRaw
+                        Dim lValue As Integer = frm_Monitor.depths(XPos + YPos * DepthWidth) - lRaw
                         lValue = lValue * (1 / ProfileSensibility)
                         If XPos + lValue > 0 And XPos + 1 + lValue < DepthWidth Then
                             tmpBitmap.SetPixel(XPos + lValue, y, Color.Red)
@@ -585,10 +584,10 @@ Public Class frm_Vollbild
                 s = s.Replace("m", "")
                 s = s.Replace("kg", "")
                 lPos = s.IndexOf("|")
-                smassKG = Trim(s.Substring(0, lPos).ToString)
+                smassKG = Trim(s.Substring(0, lPos))
                 s = Trim(s.Substring(lPos + 1, s.Length - lPos - 1))
                 lPos = s.IndexOf("|")
-                smassM = Trim(s.Substring(0, lPos).ToString)
+                smassM = Trim(s.Substring(0, lPos))
                 s = Trim(s.Substring(lPos + 1, s.Length - lPos - 1))
                 smassBMI = Format(Val(s), "0.0")
 

@@ -631,8 +631,8 @@ Module bas_Function
 
     Sub StartMeshLab(ByVal Command_Dateiname As String)
         Dim Order As System.Diagnostics.Process
-        ' CInt of False is 0, so the question appears only when AutoDisplayPLY is off.
-        If CInt(BodyScanV2.INI.bas_INI_Function.INI_Read_Boolean("Settings", "AutoDisplayPLY", True)) = 0 Then
+        ' The question appears only when AutoDisplayPLY is off.
+        If Not BodyScanV2.INI.bas_INI_Function.INI_Read_Boolean("Settings", "AutoDisplayPLY", True) Then
             If MsgBox("Wollen Sie die Daten anzeigen", MsgBoxStyle.YesNo, "Renrotor") = MsgBoxResult.No Then Exit Sub
 
         End If
@@ -654,7 +654,7 @@ Module bas_Function
 
             ' Reading to the end blocks until the viewer closes its output, so the calling thread
             ' waits until the viewer exits. The output is not used.
-            Dim result As String = Order.StandardOutput.ReadToEnd()
+            Order.StandardOutput.ReadToEnd()
 
             'wait for the process to exit
             Order.WaitForExit()
@@ -914,9 +914,6 @@ Module bas_Function
 
     Sub RealWorldV2(ByVal DepthMetric As Double, ByVal lineNumber As Integer, ByVal PixelNumber As Integer)
         Dim z, x, y As Integer
-        ' These locals shadow the module's DepthWidth and DepthHeight, so the module values are
-        ' not changed.
-        Dim DepthWidth, DepthHeight As Integer
 
         Const FieldOfViewWidth As Integer = 70
         Const FieldOfViewHeight As Integer = 60
@@ -930,9 +927,6 @@ Module bas_Function
         z = CInt(DepthMetric)
         y = lineNumber
         x = PixelNumber
-
-        DepthWidth = FieldOfViewHeight ' HorizontalOF
-        DepthHeight = FieldOfViewWidth 'VerticalOF 
 
         Hz = DepthHeightR / (2 * Math.Tan((FieldOfViewHeight / 2) * (System.Math.PI / 180)))
         Bz = DepthWidthR / (2 * Math.Tan((FieldOfViewWidth / 2) * (System.Math.PI / 180)))
@@ -1073,8 +1067,7 @@ Module bas_Function
 
             Using g As Graphics = Graphics.FromImage(temp)
                 Dim rectd As New Rectangle(0, 0, Region.Width, Region.Height)
-                Dim rects As Rectangle = Region
-                g.DrawImage(SourceImage, rectd, rects, GraphicsUnit.Pixel)
+                g.DrawImage(SourceImage, rectd, Region, GraphicsUnit.Pixel)
             End Using
             result = temp
         Catch
